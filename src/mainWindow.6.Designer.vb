@@ -1,0 +1,4 @@
+Partial Class mainWindow
+    Inherits System.Windows.Forms.Form
+
+End Class
