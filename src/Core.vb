@@ -1709,7 +1709,7 @@ FindNoobRepeat:
 
         'GET THE NEW TCP CONNECTION FROM THE LISTENER QUEUE FOR HANDELING
         SyncLock (queueProxyListeners.SyncRoot)
-            theAdmin.TheHTTPTransfer = New HTTPTransfer(queueProxyListeners.Dequeue())
+            theAdmin.TheHTTPTransfer = New HTTPTransfer(CType(queueProxyListeners.Dequeue(), TcpClient))
         End SyncLock
 
         connectTimeout = Now.Ticks
@@ -2731,7 +2731,7 @@ FindNoobRepeat:
                     xmlUserNamesWriter.WriteStartElement("playerNames")
 
                     'SAVE THE PLAYER NAME ENTRIES
-                    For Each theUserName As UserName In listUserNames.b.Values
+                    For Each theUserName As UserName In listUserNames.UserNameList.Values
                         xmlUserNamesWriter.WriteStartElement("playerName")
                         theUserName.writeUserNameToXML(xmlUserNamesWriter)
                         xmlUserNamesWriter.WriteEndElement()
@@ -3141,7 +3141,7 @@ FindNoobRepeat:
                 theDiskWriteBuffer = ""
                 SyncLock lockConnectionLog
                     Do While queueConnectionLog.Count > 0
-                        theDiskWriteBuffer &= queueConnectionLog.Dequeue.ToString
+                        theDiskWriteBuffer &= queueConnectionLog.Dequeue.ToString & vbCrLf
                         System.Threading.Thread.Sleep(1)
                     Loop
                 End SyncLock
@@ -3504,7 +3504,7 @@ LogMessageOnly:
 
             Case "pban"
                 If theCommand.TheParamsArr.Length <> 0 Then
-                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(1).ToString)
+                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(0).ToString)
 
                     If theUserCommand Is Nothing Then
                         theReply = "ERROR - Permaban failed: Player not found or too many similar names"
@@ -3513,22 +3513,22 @@ LogMessageOnly:
                             theNewCustomBan = New CustomBan(theUserCommand)
 
                             theBanType = ""
-                            If theCommand.TheParamsArr.Length > 2 Then theBanType = theCommand.TheParamsArr(2).ToString
+                            If theCommand.TheParamsArr.Length > 1 Then theBanType = theCommand.TheParamsArr(1).ToString
 
                             If theBanType = "ip" Then
                                 theNewCustomBan.Domain = ""
                                 theNewCustomBan.UserName = ""
                                 theNewCustomBan.ProfileID = 0
                             ElseIf theBanType = "id" Then
-                                theNewCustomBan.IP = 0
+                                theNewCustomBan.IP = ""
                                 theNewCustomBan.Domain = ""
                                 theNewCustomBan.UserName = ""
                             ElseIf theBanType = "domain" Then
-                                theNewCustomBan.IP = 0
+                                theNewCustomBan.IP = ""
                                 theNewCustomBan.UserName = ""
                                 theNewCustomBan.ProfileID = 0
                             ElseIf theBanType = "name" Then
-                                theNewCustomBan.IP = 0
+                                theNewCustomBan.IP = ""
                                 theNewCustomBan.Domain = ""
                                 theNewCustomBan.ProfileID = 0
                             ElseIf theBanType <> "full" Then
@@ -3551,7 +3551,7 @@ LogMessageOnly:
 
             Case "kick"
                 If theCommand.TheParamsArr.Length <> 0 Then
-                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(1))
+                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(0))
                     If Not (theUserCommand Is Nothing) Then
 
                         If theUserCommand.AdminUser Is Nothing Then
@@ -3567,7 +3567,7 @@ LogMessageOnly:
 
             Case "cryban"
                 If theCommand.TheParamsArr.Length <> 0 Then
-                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(1))
+                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(0))
                     If Not (theUserCommand Is Nothing) Then
                         If theUserCommand.AdminUser Is Nothing Then
                             theCommandString = "ban " & theUserCommand.ProfileID.ToString
@@ -3583,7 +3583,7 @@ LogMessageOnly:
                 'rcon pb_sv_ban {number}
             Case "punkban"
                 If theCommand.TheParamsArr.Length <> 0 Then
-                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(1))
+                    theUserCommand = theServerConnection.getUserByPartialName(theCommand.TheParamsArr(0))
                     If Not (theUserCommand Is Nothing) Then
                         If theUserCommand.AdminUser Is Nothing Then
                             theCommandString = "pb_sv_ban " & theUserCommand.SlotID.ToString

@@ -171,6 +171,8 @@ Public Class HTTPTransfer
                     End If
                 End If
 
+                If GetHeaderItem("Content-Length") <> "" Then _ContentLength = GetHeaderItem("Content-Length")
+
                 Dim modSinceDateTime = GetHeaderItem("If-Modified-Since")
                 If _ContentEncoding <> "" Then _ContentEncoding = GetHeaderItem("Accept")
 
@@ -531,7 +533,7 @@ Public Class HTTPTransfer
             If _TheTCPStream.DataAvailable Then
 
                 Try
-                    buffer = _TheTCPStream.Read(myBytes, buffer, 32000)
+                    buffer = _TheTCPStream.Read(myBytes, totalBufferSize, 32000 - totalBufferSize)
                     If buffer > 0 Then
                         _HeaderText += Encoding.ASCII.GetString(myBytes, totalBufferSize, buffer)  'Save Header Text
                         totalBufferSize += buffer   'Add To Grand Total Of Bytes Read
@@ -569,9 +571,9 @@ Public Class HTTPTransfer
 
                 Try
                     If _ContentLength < 1 Then
-                        If buffer + 32000 > myBytes.Length Then ReDim Preserve myBytes(buffer + 32000)  'Increase Buffer Size To Match Amount Of Data To Read
-                        buffer = _TheTCPStream.Read(myBytes, buffer, 32000)
-                    Else : buffer = _TheTCPStream.Read(myBytes, buffer, _ContentLength - buffer)
+                        If totalBufferSize + 32000 > myBytes.Length Then ReDim Preserve myBytes(totalBufferSize + 32000)  'Increase Buffer Size To Match Amount Of Data To Read
+                        buffer = _TheTCPStream.Read(myBytes, totalBufferSize, 32000)
+                    Else : buffer = _TheTCPStream.Read(myBytes, totalBufferSize, _ContentLength + _HeaderText.Length - totalBufferSize)
                     End If
 
                     If buffer > 0 Then totalBufferSize += buffer   'Add To Grand Total Of Bytes Read

@@ -105,7 +105,7 @@ Partial Public Class mainWindow
         theDialog.Dispose()
     End Sub
 
-    Private Sub buttonWebServerSaveSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub buttonWebServerSaveSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonWebServerSaveSettings.Click
         HTTPTransfer.webServerListenAddress = comboBoxWebServerListenAddress.Text
         HTTPTransfer.webServerListenPort = textBoxWebServerListenPort.Text
         HTTPTransfer.webServerRootFolder = textBoxWebServerRootFolder.Text
@@ -145,13 +145,13 @@ Partial Public Class mainWindow
                 ' The index is only compared against the list count. The entry actually moved is
                 ' found by the selected item's text.
                 Dim index As Short = listViewPlayerNames.SelectedItems(0).Index
-                If index < listUserNames.userNames.Count Then
+                If index < listUserNames.UserNameList.Count Then
                     Dim theUserName As UserName = listUserNames.getUserName(listViewPlayerNames.SelectedItems(0).Text)
                     If Not theUserName Is Nothing Then
                         ' The entry is removed by its name and then appended through Add, which
                         ' places it last. Both steps run under lockDailyUsers so other users of
                         ' the list see either the old order or the new one.
-                        listUserNames.userNames.Remove(theUserName.userName)
+                        listUserNames.UserNameList.Remove(theUserName.userName)
                         listUserNames.Add(theUserName)
                         Call mainWindowFormUpdate(1)
                     End If

@@ -7,7 +7,7 @@ Partial Public Class mainWindow
 
     Public Shared BanListLastRefreshed As Long = 0
 
-    Private Sub mainWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mainWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The version literal 4.104D also appears in the startup log entry and the tray tooltip;
         ' all three must be changed together.
         Me.Text = "MPRconnect " & (4.104D).ToString & " [Disconnected]"
@@ -61,7 +61,7 @@ Partial Public Class mainWindow
 
         mainWindowFormUpdate(3)
     End Sub
-    Private Sub mainWindow_Close(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub mainWindow_Close(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Once isAppClosing is True this handler does nothing, so a second close event won't
         ' disconnect or save again.
         If isAppClosing = False Then
@@ -107,7 +107,7 @@ Partial Public Class mainWindow
             End If
         End If
     End Sub
-    Private Sub mainWindow_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mainWindow_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         performWindowResize()
     End Sub
     Private Sub performWindowResize()

@@ -433,7 +433,7 @@ Partial Public Class mainWindow
 
             Dim targetName As String = ""
             Dim selectedImages As Array = Me.getSelectedListViewIndexArray(Me.listViewPlayerNames)
-            Dim theUserNameList As Hashtable = listUserNames.HashTable
+            Dim theUserNameList As Hashtable = listUserNames.UserNameList
 
             hitCount = 0
             Dim theUserName As UserName
@@ -450,7 +450,7 @@ Partial Public Class mainWindow
 
                 If hitCount >= Me.listViewPlayerNames.Items.Count Then Me.listViewPlayerNames.Items.Add(New System.Windows.Forms.ListViewItem(New String() {"", "", "", "", "", ""}))
 
-                Me.listViewPlayerNames.Items(hitCount).SubItems(0).Text = theUserName.Name
+                Me.listViewPlayerNames.Items(hitCount).SubItems(0).Text = theUserName.UserName
                 Me.listViewPlayerNames.Items(hitCount).SubItems(1).Text = theUserName.ProfileIDsString
                 Me.listViewPlayerNames.Items(hitCount).SubItems(2).Text = targetName
 

@@ -85,7 +85,7 @@ Partial Public Class mainWindow
             Dim anAutoSayInterval As Long = Convert.ToInt32(Me.textBoxAutoSayInterval.Text)
             ' The item index is Int16, so the list can hold at most 32767 entries here.
             For i As Int16 = 0 To Me.listViewAutoSay.Items.Count - 1
-                autoSayObject.AddAutoSayItem(i, Me.listViewAutoSay.Items(i).SubItems(0).Text, anAutoSayInterval)
+                autoSayObject.AddAutoSayItem(Me.listViewAutoSay.Items(i).SubItems(0).Text, anAutoSayInterval)
             Next
             AutoSay.autoSayIsEnabled = Me.checkBoxAutoSayEnabled.Checked
             autoSayObject.AutoSayDelay = Convert.ToInt32(Me.textBoxAutoSayWait.Text)
@@ -399,9 +399,9 @@ Partial Public Class mainWindow
         ' The log start or stop only runs when the setting actually changes.
         If connectionLogSaveToDisk <> Me.checkBoxSaveConnectionLogToDisk.Checked Then
             If Me.checkBoxSaveConnectionLogToDisk.Checked Then
-                stopDiskConnectionLog()
-            Else
                 startDiskConnectionLog()
+            Else
+                stopDiskConnectionLog()
             End If
         End If
         keepConnectionLog = Me.checkBoxKeepConnectionLog.Checked
@@ -501,7 +501,7 @@ Partial Public Class mainWindow
             MsgBox("Error: please choose or enter a filename in the dropdown box first")
         Else
             ' This writes the editor text to the same root-relative path that Load reads from.
-            saveStringToASCIIDiskFile(Me.TextBoxConfigEditor.Text, theServerRootDirectory & "\" & Me.comboBoxConfigFileEditorFile.Text)
+            saveStringToASCIIDiskFile(theServerRootDirectory & "\" & Me.comboBoxConfigFileEditorFile.Text, Me.TextBoxConfigEditor.Text)
         End If
     End Sub
     Private Sub buttonSaveRconnectProxyDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonSaveRconnectProxyDetails.Click
