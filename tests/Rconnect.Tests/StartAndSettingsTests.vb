@@ -1,0 +1,27 @@
+Public Class StartAndSettingsTests
+
+    <Fact>
+    Public Sub Job01_StartCreatesSettingsAndCloseSavesThem()
+        Dim theFolder As String = NewFolder()
+        StartProgram(theFolder)
+        Try
+            WaitForLog("Empty settings file found, creating new file...")
+            WaitForLog("Rconnect 4.104 started")
+            Assert.True(File.Exists(Path.Combine(theFolder, "RconnectSettings.xml")))
+            Assert.Equal("MPRconnect 4.104 [Disconnected]", Window.Text)
+            httpServerPort = 61234
+        Finally
+            CloseProgram()
+        End Try
+        httpServerPort = 1
+
+        StartProgram(theFolder)
+        Try
+            WaitForLog("Loading settings...")
+            Assert.Equal(61234, httpServerPort)
+        Finally
+            CloseProgram()
+        End Try
+    End Sub
+
+End Class
