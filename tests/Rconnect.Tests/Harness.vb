@@ -55,6 +55,76 @@ Public Module Harness
         Window.Invoke(theAction)
     End Sub
 
+    ''' <summary>
+    ''' Clicks as a user does: the tabs that hold the control are brought to the front first.
+    ''' </summary>
+    Public Sub Click(ByVal theButton As Control)
+        ShowTab(theButton)
+        UI(Sub()
+               If TypeOf theButton Is Button Then CType(theButton, Button).PerformClick() Else CType(theButton, CheckBox).Checked = Not CType(theButton, CheckBox).Checked
+           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Brings the tabs that hold the control to the front and waits, as a user does, until the
+    ''' window's refresh has enabled it.
+    ''' </summary>
+    Public Sub ShowTab(ByVal theControl As Control)
+        UI(Sub() ShowTabsOf(theControl))
+        Assert.True(WaitFor(Function()
+                                Dim isEnabled As Boolean
+                                UI(Sub() isEnabled = theControl.Enabled)
+                                Return isEnabled
+                            End Function), theControl.Name & " stays disabled")
+    End Sub
+
+    Private Sub ShowTabsOf(ByVal theControl As Control)
+        Dim theParent As Control = theControl.Parent
+        Do While theParent IsNot Nothing
+            If TypeOf theParent Is TabPage Then CType(theParent.Parent, TabControl).SelectedTab = CType(theParent, TabPage)
+            theParent = theParent.Parent
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a button that opens a message or input box, types the answer (if any) and presses
+    ''' its first button.
+    ''' </summary>
+    Public Sub ClickAndAnswer(ByVal theButton As Button, Optional ByVal theAnswer As String = Nothing, Optional ByVal theFirst As Action = Nothing)
+        ShowTab(theButton)
+        Window.BeginInvoke(Sub()
+                               If theFirst IsNot Nothing Then theFirst()
+                               theButton.PerformClick()
+                           End Sub)
+        Dim theDialog As Form = Nothing
+        Assert.True(WaitFor(Function()
+                                UI(Sub()
+                                       For Each theForm As Form In Application.OpenForms
+                                           If theForm IsNot Window And theForm.Visible Then theDialog = theForm
+                                       Next
+                                   End Sub)
+                                Return theDialog IsNot Nothing
+                            End Function), "no dialog opened")
+        UI(Sub()
+               Dim theButtons As New List(Of Button)
+               For Each theControl As Control In AllControls(theDialog)
+                   If TypeOf theControl Is TextBox And theAnswer IsNot Nothing Then theControl.Text = theAnswer
+                   If TypeOf theControl Is Button Then theButtons.Add(theControl)
+               Next
+               theButtons.Sort(Function(a, b) a.Top * 1000 + a.Left - b.Top * 1000 - b.Left)
+               If theButtons.Count > 0 Then theButtons(0).PerformClick() Else theDialog.Close()
+           End Sub)
+    End Sub
+
+    Public Function AllControls(ByVal theParent As Control) As List(Of Control)
+        Dim theControls As New List(Of Control)
+        For Each theControl As Control In theParent.Controls
+            theControls.Add(theControl)
+            theControls.AddRange(AllControls(theControl))
+        Next
+        Return theControls
+    End Function
+
     Public Function WaitFor(ByVal theCondition As Func(Of Boolean), Optional ByVal theSeconds As Integer = 20) As Boolean
         Dim theEnd As DateTime = Now.AddSeconds(theSeconds)
         Do Until theCondition()
@@ -64,12 +134,21 @@ Public Module Harness
         Return True
     End Function
 
+    ''' <summary>
+    ''' The connection log as the Log tab shows it, with what the window has not taken in yet.
+    ''' </summary>
+    Public Function ConnectionLog() As String
+        Dim theText As String = ""
+        UI(Sub() theText = Window.textBoxConnectionLog.Text)
+        Return theText & theConnectionLog
+    End Function
+
     Public Function LogHas(ByVal theText As String) As Boolean
-        Return theConnectionLog.Contains(theText)
+        Return ConnectionLog().Contains(theText)
     End Function
 
     Public Sub WaitForLog(ByVal theText As String, Optional ByVal theSeconds As Integer = 20)
-        Assert.True(WaitFor(Function() LogHas(theText), theSeconds), "not logged: " & theText & vbLf & theConnectionLog)
+        Assert.True(WaitFor(Function() LogHas(theText), theSeconds), "not logged: " & theText & vbLf & ConnectionLog())
     End Sub
 
     ''' <summary>
@@ -106,7 +185,7 @@ Public Class StandIn
 
     Public Sub New(ByVal thePlayers As String, Optional ByVal theRoundSeconds As Integer = 1200)
         File.WriteAllText(PlayersFile, thePlayers)
-        Dim theStart As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CrysisServer.exe") &
+        Dim theStart As New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(StandIn).Assembly.Location), "CrysisServer.exe") &
                                              """ -port " & Port & " -password secret -round " & theRoundSeconds)
         theStart.WorkingDirectory = Folder
         theStart.UseShellExecute = False
