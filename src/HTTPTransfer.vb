@@ -777,6 +777,7 @@ Public Class HTTPTransfer
 
         Else    'Stop The Listener
 
+            webServerIsEnabled = False
             Try
                 webServerTCPListener.Stop()
             Catch tcpExcept As Exception

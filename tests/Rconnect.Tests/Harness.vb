@@ -23,6 +23,9 @@ Public Module Harness
     Public Sub StartProgram(ByVal theFolder As String)
         rconnectRunningDirectory = theFolder & "\"
         theConnectionLog = ""
+        listBans.clearAllBans()
+        listUserNames.Clear()
+        listDailyUsers.DailyUsersList.Clear()
         Dim isShown As New ManualResetEvent(False)
         theUIThread = New Thread(Sub()
                                      Window = Global.Rconnect.My.MyProject.Forms.mainWindow
@@ -40,11 +43,17 @@ Public Module Harness
     ''' </summary>
     Public Sub CloseProgram()
         isAskBeforeClosingRconnect = False
-        UI(Sub() Window.Close())
+        UI(Sub()
+               For Each theForm As Form In New ArrayList(Application.OpenForms)
+                   If theForm IsNot Window Then theForm.Close()
+               Next
+               Window.Close()
+           End Sub)
         theUIThread.Join(30000)
         Thread.Sleep(500)
         isAppClosing = False
         isRconnectMasterServerEnabled = False
+        attemptConnection = False
         isAutoConnectCryServOnStartup = False
         AntiCrash.antiCrashIsEnabled = False
         AutoSay.autoSayIsEnabled = False
@@ -56,12 +65,17 @@ Public Module Harness
     End Sub
 
     ''' <summary>
-    ''' Clicks as a user does: the tabs that hold the control are brought to the front first.
+
     ''' </summary>
-    Public Sub Click(ByVal theButton As Control)
+    Public Sub Click(ByVal theButton As Control, Optional ByVal theFirst As Action = Nothing)
         ShowTab(theButton)
         UI(Sub()
-               If TypeOf theButton Is Button Then CType(theButton, Button).PerformClick() Else CType(theButton, CheckBox).Checked = Not CType(theButton, CheckBox).Checked
+               If theFirst IsNot Nothing Then theFirst()
+               If TypeOf theButton Is Button Then
+                   CType(theButton, Button).PerformClick()
+               Else
+                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(theButton, New Object() {EventArgs.Empty})
+               End If
            End Sub)
     End Sub
 
@@ -70,7 +84,13 @@ Public Module Harness
     ''' window's refresh has enabled it.
     ''' </summary>
     Public Sub ShowTab(ByVal theControl As Control)
-        UI(Sub() ShowTabsOf(theControl))
+        UI(Sub()
+               Dim theParent As Control = theControl.Parent
+               Do While theParent IsNot Nothing
+                   If TypeOf theParent Is TabPage Then CType(theParent.Parent, TabControl).SelectedTab = CType(theParent, TabPage)
+                   theParent = theParent.Parent
+               Loop
+           End Sub)
         Assert.True(WaitFor(Function()
                                 Dim isEnabled As Boolean
                                 UI(Sub() isEnabled = theControl.Enabled)
@@ -78,17 +98,8 @@ Public Module Harness
                             End Function), theControl.Name & " stays disabled")
     End Sub
 
-    Private Sub ShowTabsOf(ByVal theControl As Control)
-        Dim theParent As Control = theControl.Parent
-        Do While theParent IsNot Nothing
-            If TypeOf theParent Is TabPage Then CType(theParent.Parent, TabControl).SelectedTab = CType(theParent, TabPage)
-            theParent = theParent.Parent
-        Loop
-    End Sub
-
     ''' <summary>
-    ''' Clicks a button that opens a message or input box, types the answer (if any) and presses
-    ''' its first button.
+    ''' Clicks a button that opens a message or input box, and answers it (AnswerDialog).
     ''' </summary>
     Public Sub ClickAndAnswer(ByVal theButton As Button, Optional ByVal theAnswer As String = Nothing, Optional ByVal theFirst As Action = Nothing)
         ShowTab(theButton)
@@ -96,15 +107,30 @@ Public Module Harness
                                If theFirst IsNot Nothing Then theFirst()
                                theButton.PerformClick()
                            End Sub)
-        Dim theDialog As Form = Nothing
+        AnswerDialog(theAnswer)
+    End Sub
+
+    ''' <summary>
+    ''' Waits for an open form of that type other than the main window.
+    ''' </summary>
+    Public Function OpenForm(Of T As Form)() As T
+        Dim theFound As T = Nothing
         Assert.True(WaitFor(Function()
                                 UI(Sub()
                                        For Each theForm As Form In Application.OpenForms
-                                           If theForm IsNot Window And theForm.Visible Then theDialog = theForm
+                                           If theForm IsNot Window And theForm.Visible And TypeOf theForm Is T Then theFound = theForm
                                        Next
                                    End Sub)
-                                Return theDialog IsNot Nothing
-                            End Function), "no dialog opened")
+                                Return theFound IsNot Nothing
+                            End Function), "no " & GetType(T).Name & " opened")
+        Return theFound
+    End Function
+
+    ''' <summary>
+    ''' Types the answer (if any) into the open message or input box and presses its first button.
+    ''' </summary>
+    Public Sub AnswerDialog(Optional ByVal theAnswer As String = Nothing)
+        Dim theDialog As Form = OpenForm(Of Form)()
         UI(Sub()
                Dim theButtons As New List(Of Button)
                For Each theControl As Control In AllControls(theDialog)
@@ -114,6 +140,7 @@ Public Module Harness
                theButtons.Sort(Function(a, b) a.Top * 1000 + a.Left - b.Top * 1000 - b.Left)
                If theButtons.Count > 0 Then theButtons(0).PerformClick() Else theDialog.Close()
            End Sub)
+        WaitFor(Function() Not theDialog.Visible, 5)
     End Sub
 
     Public Function AllControls(ByVal theParent As Control) As List(Of Control)
@@ -162,6 +189,29 @@ Public Module Harness
         UI(Sub() Window.buttonConnectToggle.PerformClick())
     End Sub
 
+    ''' <summary>
+    ''' Serves the page once over HTTP on loopback; returns its URL.
+    ''' </summary>
+    Public Function ServePage(ByVal theBody As String) As String
+        Dim theListener As New TcpListener(Net.IPAddress.Loopback, 0)
+        theListener.Start()
+        Dim theThread As New Thread(Sub()
+                                        Using theClient As TcpClient = theListener.AcceptTcpClient()
+                                            Dim theStream As NetworkStream = theClient.GetStream()
+                                            Dim theBuffer(4095) As Byte
+                                            theStream.Read(theBuffer, 0, theBuffer.Length)
+                                            Dim theReply As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/html" & vbCrLf &
+                                                "Content-Length: " & theBody.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & theBody)
+                                            theStream.Write(theReply, 0, theReply.Length)
+                                            Thread.Sleep(500)
+                                        End Using
+                                        theListener.Stop()
+                                    End Sub)
+        theThread.IsBackground = True
+        theThread.Start()
+        Return "http://127.0.0.1:" & CType(theListener.LocalEndpoint, Net.IPEndPoint).Port & "/bans.html"
+    End Function
+
     Public Function FreePort() As Integer
         Dim theListener As New TcpListener(Net.IPAddress.Loopback, 0)
         theListener.Start()
@@ -181,7 +231,7 @@ Public Class StandIn
     Public ReadOnly Port As Integer = FreePort()
     Public ReadOnly Folder As String = NewFolder()
     Private ReadOnly theProcess As Process
-    Private ReadOnly theCommands As New List(Of String)
+    Private ReadOnly theLines As New List(Of KeyValuePair(Of DateTime, String))
 
     Public Sub New(ByVal thePlayers As String, Optional ByVal theRoundSeconds As Integer = 1200)
         File.WriteAllText(PlayersFile, thePlayers)
@@ -192,12 +242,12 @@ Public Class StandIn
         theStart.RedirectStandardOutput = True
         theProcess = Process.Start(theStart)
         AddHandler theProcess.OutputDataReceived, Sub(sender, e)
-                                                      SyncLock theCommands
-                                                          If e.Data IsNot Nothing Then theCommands.Add(e.Data)
+                                                      SyncLock theLines
+                                                          If e.Data IsNot Nothing Then theLines.Add(New KeyValuePair(Of DateTime, String)(Now, e.Data))
                                                       End SyncLock
                                                   End Sub
         theProcess.BeginOutputReadLine()
-        Assert.True(WaitFor(Function() Received("")), "the stand-in game server did not start")
+        Assert.True(WaitFor(Function() Lines("Stand-in").Count > 0), "the stand-in game server did not start")
     End Sub
 
     Public ReadOnly Property PlayersFile() As String
@@ -213,19 +263,20 @@ Public Class StandIn
     End Property
 
     ''' <summary>
-    ''' True once the server has received a command line that starts with the text.
+    ''' The console lines that start with the text, with the time each came.
     ''' </summary>
-    Public Function Received(ByVal theCommand As String) As Boolean
-        SyncLock theCommands
-            For Each theLine As String In theCommands
-                If theLine.StartsWith("COMMAND: " & theCommand) Or (theCommand = "" And theLine.StartsWith("Stand-in")) Then Return True
-            Next
+    Public Function Lines(ByVal theStart As String) As List(Of KeyValuePair(Of DateTime, String))
+        SyncLock theLines
+            Return theLines.FindAll(Function(theLine) theLine.Value.StartsWith(theStart))
         End SyncLock
-        Return False
+    End Function
+
+    Public Function Received(ByVal theCommand As String) As Boolean
+        Return Lines("COMMAND: " & theCommand).Count > 0
     End Function
 
     Public Sub WaitForCommand(ByVal theCommand As String, Optional ByVal theSeconds As Integer = 20)
-        Assert.True(WaitFor(Function() Received(theCommand), theSeconds), "the server did not receive: " & theCommand)
+        Assert.True(WaitFor(Function() Received(theCommand), theSeconds), "the server did not receive: " & theCommand & vbLf & ConnectionLog())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

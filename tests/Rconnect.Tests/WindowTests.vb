@@ -1,0 +1,290 @@
+Imports System.Net.Sockets
+Imports System.Threading
+
+''' <summary>
+''' The jobs that are done in the main window alone, or against the stand-in game server.
+''' </summary>
+Public Class WindowTests
+
+    Private Const AliceAndBob As String = "1,Alice,1001,203.0.113.5:6000,50,3" & vbLf & "2,Bob,1002,198.51.100.7:6001,80,3" & vbLf
+
+    <Fact>
+    Public Sub Job02_SettingsAreSavedShownAfterRestartAndNonNumericIsRefused()
+        Dim theFolder As String = NewFolder()
+        Dim theSettingsFile As String = Path.Combine(theFolder, "RconnectSettings.xml")
+        StartProgram(theFolder)
+        Try
+            UI(Sub()
+                   Window.textBoxServerAddress.Text = "gameserver.example"
+                   Window.textBoxHttpPort.Text = "64100"
+                   Window.checkBoxWarnBeforeBan.Checked = True
+               End Sub)
+            Click(Window.buttonSaveServerSettings)
+            Assert.Contains("<httpServerAddress>gameserver.example</httpServerAddress>", File.ReadAllText(theSettingsFile))
+
+            Dim theSaved As String = File.ReadAllText(theSettingsFile)
+            UI(Sub() Window.textBoxHttpPort.Text = "abc")
+            Assert.ThrowsAny(Of Exception)(Sub() Click(Window.buttonSaveServerSettings))
+            Assert.Equal(theSaved, File.ReadAllText(theSettingsFile))
+        Finally
+            CloseProgram()
+        End Try
+        httpServerAddress = "localhost"
+        WarnBeforeBan = False
+
+        StartProgram(theFolder)
+        Try
+            UI(Sub()
+                   Assert.Equal("gameserver.example", Window.textBoxServerAddress.Text)
+                   Assert.Equal("64100", Window.textBoxHttpPort.Text)
+                   Assert.True(Window.checkBoxWarnBeforeBan.Checked)
+               End Sub)
+        Finally
+            CloseProgram()
+            WarnBeforeBan = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job06_BanSavedInBanWindowKicksMatchingPlayer()
+        Using server As New StandIn(AliceAndBob)
+            StartProgram(NewFolder())
+            Try
+                ConnectTo(server.Port)
+                WaitForLog("CONNECTED: Bob")
+                Click(Window.buttonAddBan)
+                Dim theBanWindow As banWindow = OpenForm(Of banWindow)()
+                UI(Sub()
+                       theBanWindow.textBoxBanTitle.Text = "Bob's range"
+                       theBanWindow.textBoxBanIP.Text = "198\.51\.100\..*"
+                       theBanWindow.textBoxBanReason.Text = "cheating"
+                       theBanWindow.checkBoxBanActive.Checked = True
+                       theBanWindow.buttonSave.PerformClick()
+                   End Sub)
+                server.WaitForCommand("kickid 2")
+                WaitForLog("BANNED: 'Bob' (198.51.100.7 Profile: 1002 #2) Reason: ")
+                Assert.False(server.Received("kickid 1"))
+            Finally
+                CloseProgram()
+            End Try
+            Assert.Contains("Bob's range", File.ReadAllText(rconnectRunningDirectory.TrimEnd("\"c) & "/RconnectBans.xml"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job07_DownloadNowImportsNewBansAndSkipsHeldOnes()
+        Dim theFolder As String = NewFolder()
+        File.WriteAllText(Path.Combine(theFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>held</Title><IP>203\.0\.113\.5</IP><Domain>held.example</Domain><ProfileID>1001</ProfileID><UID>1</UID></rconnectBanEntry></rconnectBans>")
+        AutomaticBanDownloadURL = ServePage("<html><rconnectBanEntry><Title>same IP</Title><IP>203\.0\.113\.5</IP><Domain>a.example</Domain><ProfileID>7</ProfileID></rconnectBanEntry>" &
+                                            "<rconnectBanEntry><Title>new one</Title><IP>192\.0\.2\.1</IP><Domain>b.example</Domain><ProfileID>8</ProfileID><Reason>downloaded</Reason></rconnectBanEntry></html>")
+        StartProgram(theFolder)
+        Try
+            ClickAndAnswer(Window.buttonBanDownloadNow)
+            AnswerDialog()
+            Assert.Equal(2, listBans.BanArrayList.Count)
+            Assert.Equal("new one", CType(listBans.BanArrayList(1), CustomBan).Title)
+            Assert.Equal("downloaded", CType(listBans.BanArrayList(1), CustomBan).Reason)
+        Finally
+            CloseProgram()
+            AutomaticBanDownloadURL = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job12_ConfigEditorSavesAndLoadsFileInServerRootFolder()
+        theServerRootDirectory = NewFolder()
+        StartProgram(NewFolder())
+        Try
+            UI(Sub()
+                   Window.comboBoxConfigFileEditorFile.Text = "server.cfg"
+                   Window.TextBoxConfigEditor.Text = "sv_maxplayers = 16"
+               End Sub)
+            Click(Window.buttonConfigEditorSaveFile)
+            Assert.Equal("sv_maxplayers = 16", File.ReadAllText(Path.Combine(theServerRootDirectory, "server.cfg")))
+            UI(Sub() Window.TextBoxConfigEditor.Text = "")
+            Click(Window.buttonConfigEditorLoadFile)
+            UI(Sub() Assert.Equal("sv_maxplayers = 16", Window.TextBoxConfigEditor.Text))
+        Finally
+            CloseProgram()
+            theServerRootDirectory = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Job13_NameSavedInNameWindowKicksPlayerWithOtherProfile()
+        Using server As New StandIn(AliceAndBob)
+            Dim theFolder As String = NewFolder()
+            StartProgram(theFolder)
+            Try
+                Click(Window.buttonPlayerNameAdd)
+                Dim theNameWindow As UserNameWindow = OpenForm(Of UserNameWindow)()
+                UI(Sub()
+                       theNameWindow.textBoxUserName.Text = "Ali*"
+                       theNameWindow.comboBoxUserNameAction.SelectedIndex = 1
+                       theNameWindow.textBoxUserNameProfileIDs.Text = "999"
+                       theNameWindow.buttonUserNameSave.PerformClick()
+                   End Sub)
+                Click(Window.buttonSaveNames)
+                Assert.Contains("<UserName>Ali*</UserName>", File.ReadAllText(Path.Combine(theFolder, "RconnectPlayerNames.xml")))
+
+                ConnectTo(server.Port)
+                server.WaitForCommand("kickid 1")
+                WaitForLog("KICKED: 'Alice' (203.0.113.5 Profile: 1001 #1) Reason: Player name reserved - details do does not match")
+                Assert.False(server.Received("kickid 2"))
+            Finally
+                CloseProgram()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job15_ServerLogChatIsShownAndAdminChatCommandsAreCarriedOut()
+        Using server As New StandIn(AliceAndBob & "3,Boss,1003,192.0.2.10:6002,40,3" & vbLf)
+            Dim theFolder As String = NewFolder()
+            rconnectRunningDirectory = theFolder & "\"
+            Dim theBoss As New Admin()
+            theBoss.UserName = "Boss"
+            theBoss.Password = "pw"
+            theBoss.ProfileIDsString = "1003"
+            theBoss.IsEnabled = True
+            listAdmins.Clear()
+            listAdmins.Add(theBoss)
+            saveAdminsToXML()
+            File.WriteAllText(server.LogFile, "")
+            theLogFileLocation = server.LogFile
+            ChatAdminCommandsActive = True
+            StartProgram(theFolder)
+            Try
+                ConnectTo(server.Port)
+                WaitForLog("SERVER LOGFILE: Found, and monitoring")
+                WaitForLog("CONNECTED: Boss")
+                File.AppendAllText(server.LogFile, "CHAT Alice to ALL:" & vbCrLf & "   hello there" & vbCrLf)
+                ShowTab(Window.textBoxInGameChat)
+                Assert.True(WaitFor(Function()
+                                        Dim theChat As String = ""
+                                        UI(Sub() theChat = Window.textBoxInGameChat.Text)
+                                        Return theChat.Contains("hello there")
+                                    End Function))
+
+                File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !kick Bob" & vbCrLf)
+                server.WaitForCommand("kickid 2")
+                File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !pban Alice ip" & vbCrLf &
+                                                   "CHAT Boss to ALL:" & vbCrLf & "   !pban Alice name" & vbCrLf)
+                WaitForLog("CHAT COMMAND: !pban Alice name")
+                Dim theIPBan As CustomBan = listBans.BanArrayList(0)
+                Dim theNameBan As CustomBan = listBans.BanArrayList(1)
+                Assert.Equal(New String() {"203.0.113.5", "", "0"}, New String() {theIPBan.IP, theIPBan.UserName, theIPBan.ProfileID})
+                Assert.Equal(New String() {"", "Alice", "0"}, New String() {theNameBan.IP, theNameBan.UserName, theNameBan.ProfileID})
+            Finally
+                CloseProgram()
+                ChatAdminCommandsActive = False
+            End Try
+            Assert.Contains("hello there", File.ReadAllText(Path.Combine(theFolder, "RconnectInGameChat.log")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job16_ConnectionLogOneEntryALineAndDailyUsersSaved()
+        Using server As New StandIn(AliceAndBob)
+            Dim theFolder As String = NewFolder()
+            Dim theLogFile As String = Path.Combine(theFolder, "RconnectConnection.log")
+            connectionLogSaveToDisk = False
+            StartProgram(theFolder)
+            Try
+                updateConnectionStatusLog("BEFORE TICKING")
+                Click(Window.buttonSaveLogSettings, Sub() Window.checkBoxSaveConnectionLogToDisk.Checked = True)
+                updateConnectionStatusLog("FIRST ENTRY")
+                updateConnectionStatusLog("SECOND ENTRY")
+                ConnectTo(server.Port)
+                WaitForLog("CONNECTED: Bob")
+                Assert.True(WaitFor(Function() File.Exists(theLogFile) AndAlso File.ReadAllText(theLogFile).Contains("CONNECTED: Bob")))
+            Finally
+                CloseProgram()
+            End Try
+            Dim theLines As String() = File.ReadAllLines(theLogFile)
+            Assert.DoesNotContain(theLines, Function(theLine) theLine.Contains("BEFORE TICKING"))
+            Assert.Contains(theLines, Function(theLine) theLine.EndsWith(": FIRST ENTRY"))
+            Assert.All(theLines, Sub(theLine) Assert.Matches("^\d+/\d+/\d+ \d+:\d+:\d+( [AP]M)?: [^\r]*$", theLine))
+            Assert.All(theLines, Sub(theLine) Assert.Equal(1, Text.RegularExpressions.Regex.Matches(theLine, "\d+/\d+/\d+ \d+:\d+:\d+").Count))
+            Assert.Contains("<UserName>Bob</UserName>", File.ReadAllText(Path.Combine(theFolder, "RconnectDailyUsers.xml")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job17_WebServerSettingsSavedAndPagesServedWithTagsAnd404()
+        Dim theFolder As String = NewFolder()
+        Dim theRoot As String = NewFolder()
+        File.WriteAllText(Path.Combine(theRoot, "index.html"), "<p><rconnect:version> <rconnect:isconnected></p>")
+        Dim thePort As Integer = FreePort()
+        StartProgram(theFolder)
+        Try
+            Click(Window.buttonWebServerSaveSettings, Sub()
+                                                          Window.comboBoxWebServerListenAddress.Text = "127.0.0.1"
+                                                          Window.textBoxWebServerListenPort.Text = thePort.ToString
+                                                          Window.textBoxWebServerRootFolder.Text = theRoot
+                                                          Window.checkBoxWebServerEnabled.Checked = True
+                                                      End Sub)
+        Finally
+            CloseProgram()
+        End Try
+        HTTPTransfer.webServerListenPort = "80"
+        HTTPTransfer.webServerIsEnabled = False
+        Assert.Contains("<webServerListenPort>" & thePort & "</webServerListenPort>", File.ReadAllText(Path.Combine(theFolder, "RconnectSettings.xml")))
+
+        StartProgram(theFolder)
+        Try
+            ShowTab(Window.textBoxWebServerListenPort)
+            UI(Sub() Assert.Equal(thePort.ToString, Window.textBoxWebServerListenPort.Text))
+            Assert.True(WaitFor(Function() HTTPTransfer.webServerIsEnabled))
+            Using theClient As New Net.WebClient()
+                Assert.Equal("<p>4.104 False</p>", theClient.DownloadString("http://127.0.0.1:" & thePort & "/index.html"))
+                Dim theError As Net.WebException = Assert.Throws(Of Net.WebException)(Function() theClient.DownloadString("http://127.0.0.1:" & thePort & "/missing.html"))
+                Assert.Equal(Net.HttpStatusCode.NotFound, CType(theError.Response, Net.HttpWebResponse).StatusCode)
+            End Using
+        Finally
+            CloseProgram()
+        End Try
+        Assert.Contains("/index.html", File.ReadAllText(Path.Combine(theFolder, "RconnectWebServer.log")))
+    End Sub
+
+    <Fact>
+    Public Sub Job19_AntiCrashRestartsMissingServerFromItsPath()
+        Using server As New StandIn(AliceAndBob)
+            Dim theFolder As String = NewFolder()
+            Dim theScript As String = Path.Combine(theFolder, "restart.sh")
+            File.WriteAllText(theScript, "#!/bin/sh" & vbLf & "touch '" & theFolder & "/restarted'" & vbLf)
+            Process.Start("chmod", "+x " & theScript).WaitForExit()
+            AntiCrash.theDedicatedServerExePath = theScript
+            AntiCrash.antiCrashIsEnabled = True
+            StartProgram(theFolder)
+            Try
+                ConnectTo(server.Port)
+                WaitForLog("ANTICRASH: Server Crashed, and restarted")
+                Assert.True(WaitFor(Function() File.Exists(Path.Combine(theFolder, "restarted"))))
+            Finally
+                CloseProgram()
+                AntiCrash.theDedicatedServerExePath = ""
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job20_TrayIconSwitchesAndItsClickHidesAndShowsWindow()
+        isSystemTrayIconEnabled = False
+        StartProgram(NewFolder())
+        Try
+            Click(Window.checkBoxShowSystemTrayIcon)
+            UI(Sub() Assert.True(Window.notifyIconRconnect.Visible))
+            Dim theClick As Reflection.MethodInfo = GetType(NotifyIcon).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            UI(Sub() theClick.Invoke(Window.notifyIconRconnect, New Object() {EventArgs.Empty}))
+            UI(Sub() Assert.False(Window.Visible))
+            UI(Sub() theClick.Invoke(Window.notifyIconRconnect, New Object() {EventArgs.Empty}))
+            UI(Sub() Assert.True(Window.Visible))
+            Click(Window.checkBoxShowSystemTrayIcon)
+            UI(Sub() Assert.False(Window.notifyIconRconnect.Visible))
+        Finally
+            CloseProgram()
+        End Try
+    End Sub
+
+End Class
