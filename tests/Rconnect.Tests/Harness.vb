@@ -71,12 +71,16 @@ Public Module Harness
         ShowTab(theButton)
         UI(Sub()
                If theFirst IsNot Nothing Then theFirst()
-               If TypeOf theButton Is Button Then
-                   CType(theButton, Button).PerformClick()
-               Else
-                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(theButton, New Object() {EventArgs.Empty})
-               End If
+               Press(theButton)
            End Sub)
+    End Sub
+
+    Private Sub Press(ByVal theControl As Control)
+        If TypeOf theControl Is Button Then
+            CType(theControl, Button).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(theControl, New Object() {EventArgs.Empty})
+        End If
     End Sub
 
     ''' <summary>
@@ -101,11 +105,11 @@ Public Module Harness
     ''' <summary>
     ''' Clicks a button that opens a message or input box, and answers it (AnswerDialog).
     ''' </summary>
-    Public Sub ClickAndAnswer(ByVal theButton As Button, Optional ByVal theAnswer As String = Nothing, Optional ByVal theFirst As Action = Nothing)
+    Public Sub ClickAndAnswer(ByVal theButton As Control, Optional ByVal theAnswer As String = Nothing, Optional ByVal theFirst As Action = Nothing)
         ShowTab(theButton)
         Window.BeginInvoke(Sub()
                                If theFirst IsNot Nothing Then theFirst()
-                               theButton.PerformClick()
+                               Press(theButton)
                            End Sub)
         AnswerDialog(theAnswer)
     End Sub
