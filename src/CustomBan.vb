@@ -84,9 +84,9 @@ Public Class CustomBan
     End Sub
 
     ''' <summary>
-    ''' A missing IsActive, Time, ProfileID or LastUpdated falls back to True, 0 (no expiry), 0 (no
-    ''' ID check) or the current time. Text that is not a valid Boolean or Int64 makes Convert throw
-    ''' FormatException.
+    ''' A missing IsActive, IsMatchAll, Time, ProfileID or LastUpdated falls back to True, False, 0
+    ''' (no expiry), 0 (no ID check) or the current time. Text that is not a valid Boolean or Int64
+    ''' makes Convert throw FormatException.
     ''' </summary>
     Public Sub editBan(ByRef theXMLData As String)
         Dim tmpString As String = ""
@@ -99,6 +99,9 @@ Public Class CustomBan
 
         tmpString = getXMLElementValue(theXMLData, "IsActive")
         If tmpString <> "" Then _IsActive = Convert.ToBoolean(tmpString) Else _IsActive = True
+
+        tmpString = getXMLElementValue(theXMLData, "IsMatchAll")
+        If tmpString <> "" Then _IsMatchAll = Convert.ToBoolean(tmpString) Else _IsMatchAll = False
 
         tmpString = getXMLElementValue(theXMLData, "Time")
         If tmpString <> "" Then _Time = Convert.ToInt64(tmpString) Else _Time = 0
