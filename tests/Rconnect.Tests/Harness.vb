@@ -11,6 +11,7 @@ Imports System.Threading
 ''' </summary>
 Public Module Harness
 
+    Public Const AliceAndBob As String = "1,Alice,1001,203.0.113.5:6000,50,3" & vbLf & "2,Bob,1002,198.51.100.7:6001,80,3" & vbLf
     Public Window As mainWindow
     Private theUIThread As Thread
 
@@ -30,7 +31,13 @@ Public Module Harness
         theUIThread = New Thread(Sub()
                                      Window = Global.Rconnect.My.MyProject.Forms.mainWindow
                                      AddHandler Window.Shown, Sub() isShown.Set()
-                                     Application.Run(Window)
+                                     Try
+                                         Application.Run(Window)
+                                     Catch ex As Exception When isAppClosing
+                                         ' Mono runs the window's refresh timer outside its
+                                         ' exception handling; a tick while the closing window
+                                         ' takes its tabs apart can throw.
+                                     End Try
                                  End Sub)
         theUIThread.SetApartmentState(ApartmentState.STA)
         theUIThread.Start()

@@ -6,8 +6,6 @@ Imports System.Threading
 ''' </summary>
 Public Class WindowTests
 
-    Private Const AliceAndBob As String = "1,Alice,1001,203.0.113.5:6000,50,3" & vbLf & "2,Bob,1002,198.51.100.7:6001,80,3" & vbLf
-
     <Fact>
     Public Sub Job02_SettingsAreSavedShownAfterRestartAndNonNumericIsRefused()
         Dim theFolder As String = NewFolder()
