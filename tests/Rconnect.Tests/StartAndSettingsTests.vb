@@ -9,6 +9,15 @@ Public Class StartAndSettingsTests
             WaitForLog("Rconnect 4.104 started")
             Assert.True(File.Exists(Path.Combine(theFolder, "RconnectSettings.xml")))
             Assert.Equal("MPRconnect 4.104 [Disconnected]", Window.Text)
+            Dim theLeft As Integer
+            UI(Sub()
+                   theLeft = Window.buttonSaveServerSettings.Left
+                   Window.Width += 100
+               End Sub)
+            UI(Sub()
+                   Assert.Equal(theLeft + 100, Window.buttonSaveServerSettings.Left)
+                   Window.Width -= 100
+               End Sub)
             httpServerPort = 61234
         Finally
             CloseProgram()
