@@ -185,18 +185,18 @@ Public Class Admin
                 SyncLock lockBanList
                     listBans.addBan(theBan)
                 End SyncLock
-            Case "rconnect:editpermaban", "rconnect:deletepermaban"
-                Dim theUID As String = theParams
-                If theCommand = "rconnect:editpermaban" Then theUID = getXMLElementValue(theParams, "UID")
+            Case "rconnect:editpermaban"
                 SyncLock lockBanList
-                    theBan = listBans.getBanByID(Val(theUID))
+                    theBan = listBans.getBanByID(Val(getXMLElementValue(theParams, "UID")))
                     If theBan Is Nothing Then Return "Rconnect:Ban not found"
-                    If theCommand = "rconnect:editpermaban" Then
-                        theBan.editBan(theParams)
-                        theBan.LastModifiedBy = _UserName
-                    Else
-                        listBans.removeBan(theBan)
-                    End If
+                    theBan.editBan(theParams)
+                    theBan.LastModifiedBy = _UserName
+                End SyncLock
+            Case "rconnect:deletepermaban"
+                SyncLock lockBanList
+                    theBan = listBans.getBanByID(Val(theParams))
+                    If theBan Is Nothing Then Return "Rconnect:Ban not found"
+                    listBans.removeBan(theBan)
                 End SyncLock
             Case Else
                 Return sendCommandToQueue(theCommandLine)

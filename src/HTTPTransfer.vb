@@ -131,12 +131,6 @@ Public Class HTTPTransfer
                 If HTTPStatusCode = -1 Then Exit Property
                 _HTTPErrorCode = hTTPStatusLine.Substring(HTTPStatusFound, HTTPStatusCode - HTTPStatusFound)
 
-                Dim contentLengthString As String = GetHeaderItem("Content-Length")
-                If contentLengthString <> "" Then
-                    _ContentLength = contentLengthString
-                Else : _ContentLength = 0
-                End If
-
                 Dim tempContentType As String = GetHeaderItem("Content-Type")
                 If tempContentType <> "" Then
                     _ContentType = tempContentType
@@ -171,12 +165,17 @@ Public Class HTTPTransfer
                     End If
                 End If
 
-                If GetHeaderItem("Content-Length") <> "" Then _ContentLength = GetHeaderItem("Content-Length")
-
                 Dim modSinceDateTime = GetHeaderItem("If-Modified-Since")
                 If _ContentEncoding <> "" Then _ContentEncoding = GetHeaderItem("Accept")
 
             End If  'End If Is Response
+
+            'A Request Carries Content (An XML-RPC Call, A Form POST) As A Response Does
+            Dim contentLengthString As String = GetHeaderItem("Content-Length")
+            If contentLengthString <> "" Then
+                _ContentLength = contentLengthString
+            Else : _ContentLength = 0
+            End If
 
 
             If GetHeaderItem("Connection").ToLower = "keep-alive" Then _IsKeepAlive = True
