@@ -1857,11 +1857,12 @@ FindNoobRepeat:
                             theDuplicateBanEntry = False
 
                             For Each theCurrentBan As CustomBan In listBans.BanArrayList
-                                If theCurrentBan.IP = theNewCustomBan.IP Then
+                                'ONLY A FIELD THAT HOLDS A VALUE MAY MATCH
+                                If theNewCustomBan.IP <> "" And theCurrentBan.IP = theNewCustomBan.IP Then
                                     theDuplicateBanEntry = True
-                                ElseIf theCurrentBan.Domain = theNewCustomBan.Domain Then
+                                ElseIf theNewCustomBan.Domain <> "" And theCurrentBan.Domain = theNewCustomBan.Domain Then
                                     theDuplicateBanEntry = True
-                                ElseIf theCurrentBan.ProfileID = theNewCustomBan.ProfileID Then
+                                ElseIf theNewCustomBan.ProfileID <> 0 And theCurrentBan.ProfileID = theNewCustomBan.ProfileID Then
                                     theDuplicateBanEntry = True
                                 End If
 

@@ -36,6 +36,7 @@ Public Class DailyUserList
         SyncLock lockDailyUsers
             _ListDailyUsers.Clear()
             LastUpdateTime = Now.Ticks
+            IsDailyUserUpdated = True
         End SyncLock
     End Sub
 
@@ -54,9 +55,9 @@ Public Class DailyUserList
             theDailyUser.Domain = theUser.Domain
             theDailyUser.ProfileID = theUser.ProfileID
             theDailyUser.LastActive = Now.Ticks
-            ' Only updates to an existing entry set IsDailyUserUpdated. A new entry leaves it
-            ' unchanged.
+            ' A new entry sets IsDailyUserUpdated too, so the list view shows it.
             _ListDailyUsers.Add(theUser.ProfileID, theDailyUser)
+            IsDailyUserUpdated = True
         Else
             'Dont override a good name (we found the user)
             If theDailyUser.UserName.IndexOf("Nomad") = 0 And theUser.Name <> "Nomad" And theUser.Name <> "" Then

@@ -514,6 +514,7 @@ Public Class HTTPTransfer
         _HeaderText = ""    'Ensure Header Text Is Blank
         _ContentText = "" 'Ensure Content Is Blank
         _ContentBinary = New Byte(0) {}    'Clean Binary Data
+        If _TheTCPStream Is Nothing Then Exit Sub    'No Connection Was Made, Nothing To Read
 
         'Wait Until The Connection Is Active And There Is Data Waiting
         Do While (_TheTCPClient.Connected) And (Not isAppClosing) And Not (_TheTCPStream.DataAvailable) And ((Now.Ticks - HTTPTransferTime) / 10000000 < headerTransferTimeout)

@@ -183,7 +183,8 @@ Partial Public Class mainWindow
 
                         ' Existing rows are reused in place and overwritten in dictionary order.
                         ' The sort below reorders them, and the next rebuild overwrites them by
-                        ' position again.
+                        ' position again, with no sorter while the rows are filled.
+                        listViewDailyUsers.ListViewItemSorter = Nothing
                         For Each aDailyUser As DailyUser In listDailyUsers.DailyUsersList.Values
                             'Check if the entry matches the search criteria
                             If dailyUsersSearch <> "" Then

@@ -624,6 +624,18 @@ Partial Public Class mainWindow
         theLogFileLocation = textBoxLogFileLocation.Text
     End Sub
 
+    Private Sub textBoxAutomaticBanDownloadURL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBoxAutomaticBanDownloadURL.TextChanged
+        AutomaticBanDownloadURL = textBoxAutomaticBanDownloadURL.Text
+    End Sub
+
+    Private Sub textBoxAutomaticBanDownloadInterval_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBoxAutomaticBanDownloadInterval.TextChanged
+        AutomaticBanDownloadInterval = Val(textBoxAutomaticBanDownloadInterval.Text)
+    End Sub
+
+    Private Sub checkBoxAutomaticBanDownloadEnabled_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxAutomaticBanDownloadEnabled.Click
+        AutomaticBanDownloadEnabled = checkBoxAutomaticBanDownloadEnabled.Checked
+    End Sub
+
     Private Sub textBoxServerAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBoxServerAddress.TextChanged
     End Sub
 

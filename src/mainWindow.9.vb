@@ -139,10 +139,9 @@ Partial Public Class mainWindow
                 Dim thebanidinterface As CustomBan = Nothing
                 Dim aDel As Boolean = False
                 For i As Int32 = Me.listViewBans.SelectedItems.Count - 1 To 0 Step -1
-                    theIndex = Me.listViewBans.SelectedItems.Item(i).Index
-                    ' The list view row index is used directly as the BanArrayList index. This
-                    ' assumes the rows are shown in the same order as BanArrayList.
-                    thebanidinterface = listBans.BanArrayList.Item(theIndex)
+                    ' Column 6 of the ban list holds the ban ID, as in editBan, so a search or
+                    ' sort that reorders the rows still finds the selected ban.
+                    thebanidinterface = listBans.getBanByID(Me.listViewBans.SelectedItems.Item(i).SubItems(6).Text)
                     aDel = False
                     ' If the server has a nonzero rconnectServerVersion and is connected, the
                     ' delete is sent to the server. The local copy is then not removed here,

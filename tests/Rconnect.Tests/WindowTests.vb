@@ -46,7 +46,9 @@ Public Class WindowTests
     <Fact>
     Public Sub Job06_BanSavedInBanWindowKicksMatchingPlayer()
         Using server As New StandIn(AliceAndBob)
-            StartProgram(NewFolder())
+            Dim theFolder As String = NewFolder()
+            File.WriteAllText(Path.Combine(theFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>Griefer Gus</Title><IP>192\.0\.2\.99</IP></rconnectBanEntry></rconnectBans>")
+            StartProgram(theFolder)
             Try
                 ConnectTo(server.Port)
                 WaitForLog("CONNECTED: Bob")
@@ -62,29 +64,51 @@ Public Class WindowTests
                 server.WaitForCommand("kickid 2")
                 WaitForLog("BANNED: 'Bob' (198.51.100.7 Profile: 1002 #2) Reason: ")
                 Assert.False(server.Received("kickid 1"))
+                Click(Window.buttonSaveBanSettings)
+                Assert.Contains("Bob's range", File.ReadAllText(Path.Combine(theFolder, "RconnectBans.xml")))
+
+                ' Delete under a search removes the ban that the search shows.
+                Click(Window.buttonBansRefresh, Sub() Window.textBoxBansSearch.Text = "Bob")
+                Click(Window.buttonDeleteBan, Sub() Window.listViewBans.Items(0).Selected = True)
+                Assert.Equal("Griefer Gus", CType(listBans.BanArrayList(0), CustomBan).Title)
+                Assert.Equal(1, listBans.BanArrayList.Count)
             Finally
                 CloseProgram()
             End Try
-            Assert.Contains("Bob's range", File.ReadAllText(rconnectRunningDirectory.TrimEnd("\"c) & "/RconnectBans.xml"))
         End Using
     End Sub
 
     <Fact>
     Public Sub Job07_DownloadNowImportsNewBansAndSkipsHeldOnes()
         Dim theFolder As String = NewFolder()
-        File.WriteAllText(Path.Combine(theFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>held</Title><IP>203\.0\.113\.5</IP><Domain>held.example</Domain><ProfileID>1001</ProfileID><UID>1</UID></rconnectBanEntry></rconnectBans>")
-        AutomaticBanDownloadURL = ServePage("<html><rconnectBanEntry><Title>same IP</Title><IP>203\.0\.113\.5</IP><Domain>a.example</Domain><ProfileID>7</ProfileID></rconnectBanEntry>" &
-                                            "<rconnectBanEntry><Title>new one</Title><IP>192\.0\.2\.1</IP><Domain>b.example</Domain><ProfileID>8</ProfileID><Reason>downloaded</Reason></rconnectBanEntry></html>")
+        File.WriteAllText(Path.Combine(theFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>held</Title><IP>203\.0\.113\.5</IP><ProfileID>1001</ProfileID></rconnectBanEntry></rconnectBans>")
         StartProgram(theFolder)
         Try
-            ClickAndAnswer(Window.buttonBanDownloadNow)
+            ' The URL is typed on the Ban Download tab; bans with no domain or ID are new.
+            ClickAndAnswer(Window.buttonBanDownloadNow, Nothing, Sub() Window.textBoxAutomaticBanDownloadURL.Text = ServePage(
+                "<html><rconnectBanEntry><Title>same IP</Title><IP>203\.0\.113\.5</IP></rconnectBanEntry>" &
+                "<rconnectBanEntry><Title>new one</Title><IP>192\.0\.2\.1</IP><Reason>downloaded</Reason></rconnectBanEntry>" &
+                "<rconnectBanEntry><Title>by domain</Title><Domain>b.example</Domain></rconnectBanEntry></html>"))
             AnswerDialog()
-            Assert.Equal(2, listBans.BanArrayList.Count)
-            Assert.Equal("new one", CType(listBans.BanArrayList(1), CustomBan).Title)
+            Assert.Equal(3, listBans.BanArrayList.Count)
             Assert.Equal("downloaded", CType(listBans.BanArrayList(1), CustomBan).Reason)
+            Assert.Equal("by domain", CType(listBans.BanArrayList(2), CustomBan).Title)
+
+            UI(Sub() Window.textBoxAutomaticBanDownloadURL.Text = "http://127.0.0.1:" & FreePort() & "/bans.html")
+            Assert.Equal(-1, downloadBans())
+
+            ' Enabled and Interval set on the Ban Download tab are kept by Save settings.
+            Click(Window.checkBoxAutomaticBanDownloadEnabled, Sub() Window.textBoxAutomaticBanDownloadInterval.Text = "5")
+            Click(Window.buttonSaveServerSettings)
+            Dim theSettings As String = File.ReadAllText(Path.Combine(theFolder, "RconnectSettings.xml"))
+            Assert.Contains("<AutomaticBanDownloadEnabled>True</AutomaticBanDownloadEnabled>", theSettings)
+            Assert.Contains("<AutomaticBanDownloadURL>http://127.0.0.1:", theSettings)
+            Assert.Contains("<AutomaticBanDownloadInterval>5</AutomaticBanDownloadInterval>", theSettings)
         Finally
             CloseProgram()
             AutomaticBanDownloadURL = ""
+            AutomaticBanDownloadEnabled = False
+            AutomaticBanDownloadInterval = 120
         End Try
     End Sub
 
@@ -196,6 +220,25 @@ Public Class WindowTests
                 ConnectTo(server.Port)
                 WaitForLog("CONNECTED: Bob")
                 Assert.True(WaitFor(Function() File.Exists(theLogFile) AndAlso File.ReadAllText(theLogFile).Contains("CONNECTED: Bob")))
+
+                ' A player who joins is listed at the next refresh, beside every earlier one.
+                ShowTab(Window.listViewDailyUsers)
+                Dim theNames = Function()
+                                   Dim theList As New List(Of String)
+                                   UI(Sub()
+                                          For Each theRow As ListViewItem In Window.listViewDailyUsers.Items
+                                              theList.Add(theRow.Text)
+                                          Next
+                                      End Sub)
+                                   theList.Sort()
+                                   Return String.Join(",", theList)
+                               End Function
+                Assert.True(WaitFor(Function() theNames() = "Alice,Bob"), theNames())
+                File.AppendAllText(server.PlayersFile, "3,Carol,1003,192.0.2.10:6002,40,3" & vbLf)
+                WaitForLog("CONNECTED: Carol")
+                Assert.True(WaitFor(Function() theNames() = "Alice,Bob,Carol", 5), theNames())
+                Click(Window.buttonClearDailyUserList)
+                Assert.True(WaitFor(Function() theNames() = "", 5), theNames())
             Finally
                 CloseProgram()
             End Try
