@@ -323,7 +323,7 @@ Public Class ConnectedUser
                                 'Check User to see if this is the right user name for this reserved name
                                 If theName.isMatchUser(Me) = False Then
                                     If theName.Action() = 0 Then
-                                        sendCommandToQueue(SayCommandKickBan & " (WARNING) '" + _Name + "' IS A RESERVED NAME - PLEASE CHANGE YOUR NAME NOW (WARNING)")
+                                        sendServerCommandNow(serverTcpClient, SayCommandKickBan & " (WARNING) '" + _Name + "' IS A RESERVED NAME - PLEASE CHANGE YOUR NAME NOW (WARNING)")
                                     ElseIf theName.Action() = 1 Then
                                         kickThisUser("Player name reserved - details do does not match")
                                     End If

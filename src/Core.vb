@@ -3405,7 +3405,7 @@ FindNoobRepeat:
                                 'MULTI ADMIN COMMAND SYSTEM: CHECK THAT THE SENDER IS AN ENABLED ADMIN
                                 'AND THE TEXT IS A VALID COMMAND
                                 If ChatAdminCommandsActive = True Then
-                                    theToADMIN = theBatchString.LastIndexOf(" to ", theSearchIndex)
+                                    theToADMIN = theBatchString.LastIndexOf(" to ", theEndIndex, theEndIndex - theStartIndex1)
 
                                     'IF A TO, TEHN WE HAVE TO DO A COMMAND
                                     If theToADMIN <> -1 Then

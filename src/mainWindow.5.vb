@@ -20,6 +20,8 @@ Partial Public Class mainWindow
 
         mainWindowFormUpdate(1)
         setGUITimerRefresh()
+        buttonCustomUserButton.Text = customUserButtonText
+        buttonCustomUserButton.Visible = (customUserButtonText <> "")
 
         ' New threads are foreground by default, so these keep the process alive after the form
         ' closes until their loops end.

@@ -195,6 +195,8 @@ Partial Public Class mainWindow
 
         'May as well set the GUI timer refresh immediately here...
         setGUITimerRefresh()
+        buttonCustomUserButton.Text = customUserButtonText
+        buttonCustomUserButton.Visible = (customUserButtonText <> "")
 
         'Save all our settings to XML
         saveSettingsToXML()

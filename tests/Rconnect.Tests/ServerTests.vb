@@ -34,6 +34,7 @@ Public Class ServerTests
     Public Sub Job04_UsersTabCustomButtonSendsCommandForSelectedPlayer()
         Using server As New StandIn(AliceAndBob)
             customUserButtonAction = "x_punish %username 1 slot %slotid id %profileid"
+            customUserButtonText = "Punish >>"
             StartProgram(NewFolder())
             Try
                 ConnectTo(server.Port)
@@ -44,11 +45,13 @@ Public Class ServerTests
                                         Return theCount = 2
                                     End Function))
                 UI(Sub() Window.listViewUsers.Items(1).Selected = True)
+                UI(Sub() Assert.Equal("Punish >>", Window.buttonCustomUserButton.Text))
                 Click(Window.buttonCustomUserButton)
                 server.WaitForCommand("x_punish Bob 1 slot 2 id 1002")
             Finally
                 CloseProgram()
                 customUserButtonAction = ""
+                customUserButtonText = ""
             End Try
         End Using
     End Sub

@@ -138,20 +138,24 @@ Public Class WindowTests
             Dim theFolder As String = NewFolder()
             StartProgram(theFolder)
             Try
-                Click(Window.buttonPlayerNameAdd)
-                Dim theNameWindow As UserNameWindow = OpenForm(Of UserNameWindow)()
-                UI(Sub()
-                       theNameWindow.textBoxUserName.Text = "Ali*"
-                       theNameWindow.comboBoxUserNameAction.SelectedIndex = 1
-                       theNameWindow.textBoxUserNameProfileIDs.Text = "999"
-                       theNameWindow.buttonUserNameSave.PerformClick()
-                   End Sub)
+                ' Alice's name is reserved with "kick", Bob's with "warn", for another profile.
+                For Each theAction As Integer In New Integer() {1, 0}
+                    Click(Window.buttonPlayerNameAdd)
+                    Dim theNameWindow As UserNameWindow = OpenForm(Of UserNameWindow)()
+                    UI(Sub()
+                           theNameWindow.textBoxUserName.Text = If(theAction = 1, "Ali*", "Bob")
+                           theNameWindow.comboBoxUserNameAction.SelectedIndex = theAction
+                           theNameWindow.textBoxUserNameProfileIDs.Text = "999"
+                           theNameWindow.buttonUserNameSave.PerformClick()
+                       End Sub)
+                Next
                 Click(Window.buttonSaveNames)
                 Assert.Contains("<UserName>Ali*</UserName>", File.ReadAllText(Path.Combine(theFolder, "RconnectPlayerNames.xml")))
 
                 ConnectTo(server.Port)
                 server.WaitForCommand("kickid 1")
                 WaitForLog("KICKED: 'Alice' (203.0.113.5 Profile: 1001 #1) Reason: Player name reserved - details do does not match")
+                server.WaitForCommand("sv_say (WARNING) 'Bob' IS A RESERVED NAME", 5)
                 Assert.False(server.Received("kickid 2"))
             Finally
                 CloseProgram()
@@ -193,6 +197,8 @@ Public Class WindowTests
                 File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !pban Alice ip" & vbCrLf &
                                                    "CHAT Boss to ALL:" & vbCrLf & "   !pban Alice name" & vbCrLf)
                 WaitForLog("CHAT COMMAND: !pban Alice name")
+                File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !rc sv_say welcome to the server" & vbCrLf)
+                server.WaitForCommand("sv_say welcome to the server")
                 Dim theIPBan As CustomBan = listBans.BanArrayList(0)
                 Dim theNameBan As CustomBan = listBans.BanArrayList(1)
                 Assert.Equal(New String() {"203.0.113.5", "", "0"}, New String() {theIPBan.IP, theIPBan.UserName, theIPBan.ProfileID})
