@@ -873,6 +873,7 @@ Public Class HTTPTransfer
 
                     WebServerHitCounterInc()
                     myHTTP.GetHTTPReply() 'Read The Incoming HTTP Request
+                    If myHTTP.Mode = "POST" Then myHTTP.WebServerProcessPostForm() 'Carry Out The Form, Then Answer With The Page It Was Posted To
                     filePath = webServerRootFolder & myHTTP.LocalPath   'Find The Local Storage Of The File
 
                     If myHTTP.IsDirectory Then  'We Are Looking At A Directory
@@ -882,9 +883,7 @@ Public Class HTTPTransfer
                         End If
                     End If
 
-                    If myHTTP.Mode = "POST" Then
-                        myHTTP.WebServerProcessPostForm()
-                    ElseIf System.IO.Directory.Exists(filePath) And myHTTP.IsDirectory Then    'Detect If File Is A Directory, Create Directory List And Send It
+                    If System.IO.Directory.Exists(filePath) And myHTTP.IsDirectory Then    'Detect If File Is A Directory, Create Directory List And Send It
                         tcpIP = ""  'Clear Unused Variables
                         myHTTP.HTTPErrorCode = 200
                         myHTTP.LocalPath = filePath
@@ -918,6 +917,7 @@ Public Class HTTPTransfer
                             If myHTTP.LastModified <> System.IO.File.GetLastWriteTimeUtc(filePath) Then
                                 myHTTP.HTTPErrorCode = 200
                                 myHTTP.LocalPath = filePath
+                                myHTTP.ContentBinary = New Byte() {}    'Only The File's Bytes Follow The Header
                                 myHTTP.ContentLength = myFileLength
                                 myHTTP.LastModified = System.IO.File.GetLastWriteTimeUtc(filePath)
 
@@ -963,7 +963,7 @@ Public Class HTTPTransfer
 
                 End If
 
-                If myHTTP.IsKeepAlive Then   'Close Keep-Alive Connections
+                If Not myHTTP.IsKeepAlive Then   'Close Connections That Are Not Keep-Alive
                     myHTTP.Close()
                     myHTTP = Nothing
 
@@ -1172,6 +1172,7 @@ Public Class HTTPTransfer
     'Sub WebServerProcessPostForm Handles HTML POST Forms
     Public Sub WebServerProcessPostForm()
         Dim SData As String = _URL
+        URL = SData.Split("?"c)(0)  'The Page The Form Was Posted To
         Dim SPos As Object = SData.IndexOf("kick=")
         If SPos <> -1 Then
             sendCommandToQueue("kickid " & SData.Substring(CInt(SPos + 5)))
@@ -1183,6 +1184,7 @@ Public Class HTTPTransfer
             Dim BanNow As CustomBan = New CustomBan(BanTarget)
             BanNow.IsMatchAll = False
             BanTarget.banThisUser(BanNow)
+            listBans.addBan(BanNow)
             sendCommandToQueue("kickid " & SData.Substring(CInt(SPos + 9)))
             Exit Sub
         End If

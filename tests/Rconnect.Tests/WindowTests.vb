@@ -257,11 +257,40 @@ Public Class WindowTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Sends one request with no keep-alive header and reads the reply until the server closes.
+    ''' </summary>
+    Private Function Fetch(ByVal thePort As Integer, ByVal theRequest As String) As Byte()
+        Using theClient As New TcpClient("127.0.0.1", thePort)
+            theClient.ReceiveTimeout = 5000
+            Dim theBytes As Byte() = Text.Encoding.ASCII.GetBytes(theRequest & " HTTP/1.1" & vbCrLf & "Host: 127.0.0.1" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+            theClient.GetStream().Write(theBytes, 0, theBytes.Length)
+            Dim theReply As New MemoryStream()
+            theClient.GetStream().CopyTo(theReply)
+            Return theReply.ToArray()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The body of a 200 reply, as bytes.
+    ''' </summary>
+    Private Function PageOf(ByVal theReply As Byte()) As Byte()
+        Dim theText As String = Text.Encoding.ASCII.GetString(theReply)
+        Assert.StartsWith("HTTP/1.1 200 ", theText)
+        Dim theBody(theReply.Length - theText.IndexOf(vbCrLf & vbCrLf) - 5) As Byte
+        Array.Copy(theReply, theText.IndexOf(vbCrLf & vbCrLf) + 4, theBody, 0, theBody.Length)
+        Return theBody
+    End Function
+
     <Fact>
     Public Sub Job17_WebServerSettingsSavedAndPagesServedWithTagsAnd404()
         Dim theFolder As String = NewFolder()
         Dim theRoot As String = NewFolder()
+        Dim thePage As Byte() = Text.Encoding.ASCII.GetBytes("<p>4.104 True</p>")
         File.WriteAllText(Path.Combine(theRoot, "index.html"), "<p><rconnect:version> <rconnect:isconnected></p>")
+        Dim thePicture(1023) As Byte
+        Call New Random(7).NextBytes(thePicture)
+        File.WriteAllBytes(Path.Combine(theRoot, "picture.png"), thePicture)
         Dim thePort As Integer = FreePort()
         StartProgram(theFolder)
         Try
@@ -269,6 +298,7 @@ Public Class WindowTests
                                                           Window.comboBoxWebServerListenAddress.Text = "127.0.0.1"
                                                           Window.textBoxWebServerListenPort.Text = thePort.ToString
                                                           Window.textBoxWebServerRootFolder.Text = theRoot
+                                                          Window.textBoxWebServerMaxConnections.Text = "4"
                                                           Window.checkBoxWebServerEnabled.Checked = True
                                                       End Sub)
         Finally
@@ -278,19 +308,34 @@ Public Class WindowTests
         HTTPTransfer.webServerIsEnabled = False
         Assert.Contains("<webServerListenPort>" & thePort & "</webServerListenPort>", File.ReadAllText(Path.Combine(theFolder, "RconnectSettings.xml")))
 
-        StartProgram(theFolder)
-        Try
-            ShowTab(Window.textBoxWebServerListenPort)
-            UI(Sub() Assert.Equal(thePort.ToString, Window.textBoxWebServerListenPort.Text))
-            Assert.True(WaitFor(Function() HTTPTransfer.webServerIsEnabled))
-            Using theClient As New Net.WebClient()
-                Assert.Equal("<p>4.104 False</p>", theClient.DownloadString("http://127.0.0.1:" & thePort & "/index.html"))
-                Dim theError As Net.WebException = Assert.Throws(Of Net.WebException)(Function() theClient.DownloadString("http://127.0.0.1:" & thePort & "/missing.html"))
-                Assert.Equal(Net.HttpStatusCode.NotFound, CType(theError.Response, Net.HttpWebResponse).StatusCode)
-            End Using
-        Finally
-            CloseProgram()
-        End Try
+        Using server As New StandIn(AliceAndBob)
+            StartProgram(theFolder)
+            Try
+                ShowTab(Window.textBoxWebServerListenPort)
+                UI(Sub() Assert.Equal(thePort.ToString, Window.textBoxWebServerListenPort.Text))
+                Assert.True(WaitFor(Function() HTTPTransfer.webServerIsEnabled))
+                ConnectTo(server.Port)
+                WaitForLog("CONNECTED: Bob")
+                ' More requests than the 4 connections allowed, each closed once answered.
+                For theRequest As Integer = 1 To 6
+                    Assert.Equal(thePage, PageOf(Fetch(thePort, "GET /index.html")))
+                Next
+                Assert.StartsWith("HTTP/1.1 404 ", Text.Encoding.ASCII.GetString(Fetch(thePort, "GET /missing.html")))
+                Assert.Equal(thePicture, PageOf(Fetch(thePort, "GET /picture.png")))
+
+                ' A form posted to the page carries out its kick or permaban and gets the page back.
+                Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?kick=2")))
+                server.WaitForCommand("kickid 2")
+                Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?permaban=1")))
+                server.WaitForCommand("kickid 1")
+                Assert.Equal(1, listBans.BanArrayList.Count)
+                File.WriteAllText(server.PlayersFile, AliceAndBob)
+                Assert.True(WaitFor(Function() server.Lines("COMMAND: kickid 1").Count >= 2), "the banned player was not kicked on rejoining")
+            Finally
+                CloseProgram()
+                HTTPTransfer.webServerMaximumConcurrentConnections = 10
+            End Try
+        End Using
         Assert.Contains("/index.html", File.ReadAllText(Path.Combine(theFolder, "RconnectWebServer.log")))
     End Sub
 
