@@ -133,7 +133,7 @@ Public Class Admin
             theAccount = listAdmins.GetAdminByUsername(_UserName)
         End SyncLock
 
-        If theAccount Is Nothing OrElse theAccount.IsDeleted Or Not theAccount.IsEnabled Or _AuthString = "" OrElse
+        If theAccount Is Nothing OrElse theAccount.IsDeleted OrElse Not theAccount.IsEnabled OrElse _AuthString = "" OrElse
            MD5StringToHash(_AuthString & ":" & theAccount.Password) <> theHash Then
             _AuthString = "unauthorized"
             Return "unauthorized"
@@ -168,7 +168,7 @@ Public Class Admin
             Case "sv_port"
                 Return ServerConnection.statusServerGamePort
             Case "status"
-                Return sendCommandToQueue("status")
+                Return sendCommandToQueue("status") & processMultiAdminRconnectXML(_Account)
         End Select
 
         If Not isCommandAllowed(theCommand) Then

@@ -889,6 +889,8 @@ FindNoobRepeat:
             End If
 
             theStatusText = ServerConnection.theServerStatusText
+            'A PROXY SENDS ITS BANS WITH THE STATUS
+            If ServerConnection.rconnectServerVersion > 0 Then processMultiAdminBans(getNextStatusFind(theStatusText, "<rconnectXML>", "</rconnectXML>"))
 
             If theStatusText.IndexOf("Server Status:") > -1 Then
 

@@ -53,9 +53,9 @@ Public Class ProxyAndAutoSayTests
     ''' <summary>
     ''' Speaks to the proxy with the program's own XML-RPC client call.
     ''' </summary>
-    Private Function Login(ByVal theClient As TcpClient, ByVal thePassword As String) As String
+    Private Function Login(ByVal theClient As TcpClient, ByVal thePassword As String, Optional ByVal theName As String = "boss") As String
         Dim theChallenge As String = sendXMLRPCCommand(theClient, "challenge")
-        Return sendXMLRPCCommand(theClient, "authenticate " & MD5StringToHash(theChallenge & ":" & thePassword) & " boss")
+        Return sendXMLRPCCommand(theClient, "authenticate " & MD5StringToHash(theChallenge & ":" & thePassword) & " " & theName)
     End Function
 
     <Fact>
@@ -84,6 +84,10 @@ Public Class ProxyAndAutoSayTests
                     Assert.Equal("unauthorized", Login(theWrongClient, "nope"))
                 End Using
                 WaitForLog("ADMIN CONNECT FAIL: NOT AUTHENTICATED. boss")
+                Using theUnknownClient As New TcpClient("127.0.0.1", theProxyPort)
+                    Assert.Equal("unauthorized", Login(theUnknownClient, "pw", "ghost_admin"))
+                End Using
+                WaitForLog("ADMIN CONNECT FAIL: NOT AUTHENTICATED. ghost_admin", 5)
 
                 Using theClient As New TcpClient("127.0.0.1", theProxyPort)
                     Assert.Equal("Rconnect:Not authenticated", sendXMLRPCCommand(theClient, "kickid 1"))
@@ -144,6 +148,7 @@ Public Class ProxyAndAutoSayTests
             File.WriteAllText(Path.Combine(theProxyFolder, "RconnectAdmins.xml"),
                 "<rconnectAdmins><rconnectAdminEntry0><UserName>boss</UserName><Password>pw</Password><IsEnabled>True</IsEnabled>" &
                 "<IsKickPriv>True</IsKickPriv><IsPermabanPriv>True</IsPermabanPriv></rconnectAdminEntry0></rconnectAdmins>")
+            File.WriteAllText(Path.Combine(theProxyFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>held on the proxy</Title><ProfileID>77</ProfileID><UID>5</UID></rconnectBanEntry></rconnectBans>")
             Dim theProxy As Process = Process.Start(New ProcessStartInfo("mono", "Rconnect.exe") With {.WorkingDirectory = theProxyFolder, .UseShellExecute = False})
             Try
                 Assert.True(WaitFor(Function() server.Received("sv_port"), 60), "the proxy copy did not connect")
@@ -162,6 +167,19 @@ Public Class ProxyAndAutoSayTests
                     Click(Window.buttonSendCommand, Sub() Window.textBoxSendCommand.Text = "kickid 2")
                     server.WaitForCommand("kickid 2")
 
+                    ' The Bans tab lists the proxy's bans, as each status reply brings them.
+                    ShowTab(Window.listViewBans)
+                    Dim theTitles = Function()
+                                        Dim theList As New List(Of String)
+                                        UI(Sub()
+                                               For Each theRow As ListViewItem In Window.listViewBans.Items
+                                                   theList.Add(theRow.Text)
+                                               Next
+                                           End Sub)
+                                        Return String.Join(",", theList)
+                                    End Function
+                    Assert.True(WaitFor(Function() theTitles() = "held on the proxy"), theTitles())
+
                     Click(Window.buttonAddBan)
                     Dim theBanWindow As banWindow = OpenForm(Of banWindow)()
                     UI(Sub()
@@ -175,13 +193,8 @@ Public Class ProxyAndAutoSayTests
                     Assert.True(WaitFor(Function() File.Exists(theProxyBans) AndAlso File.ReadAllText(theProxyBans).Contains("<LastModifiedBy>boss</LastModifiedBy>")))
                     Assert.Contains("<ProfileID>4242</ProfileID>", File.ReadAllText(theProxyBans))
 
-                    ShowTab(Window.listViewBans)
-                    Assert.True(WaitFor(Function()
-                                            Dim theCount As Integer
-                                            UI(Sub() theCount = Window.listViewBans.Items.Count)
-                                            Return theCount = 1
-                                        End Function))
-                    Click(Window.buttonEditBan, Sub() Window.listViewBans.Items(0).Selected = True)
+                    Assert.True(WaitFor(Function() theTitles() = "held on the proxy,from the client"), theTitles())
+                    Click(Window.buttonEditBan, Sub() Window.listViewBans.Items(1).Selected = True)
                     Dim theEditWindow As banWindow = OpenForm(Of banWindow)()
                     UI(Sub()
                            theEditWindow.textBoxBanReason.Text = "edited on the client"
@@ -190,9 +203,10 @@ Public Class ProxyAndAutoSayTests
                     WaitForLog("PERMABAN EDITED ON SERVER: 'from the client'")
                     Assert.True(WaitFor(Function() File.ReadAllText(theProxyBans).Contains("<Reason>edited on the client</Reason>")))
 
-                    Click(Window.buttonDeleteBan, Sub() Window.listViewBans.Items(0).Selected = True)
+                    Click(Window.buttonDeleteBan, Sub() Window.listViewBans.Items(1).Selected = True)
                     WaitForLog("PERMABAN DELETED FROM SERVER: 'from the client'")
-                    Assert.False(File.Exists(theProxyBans))
+                    Assert.DoesNotContain("from the client", File.ReadAllText(theProxyBans))
+                    Assert.True(WaitFor(Function() theTitles() = "held on the proxy"), theTitles())
                 Finally
                     CloseProgram()
                 End Try
