@@ -181,6 +181,20 @@ Public Module Harness
         Return theText & theConnectionLog
     End Function
 
+    ''' <summary>
+    ''' The first column of the list view's rows, joined by commas, in the rows' order or sorted.
+    ''' </summary>
+    Public Function RowTitles(ByVal theListView As ListView, Optional ByVal isSorted As Boolean = False) As String
+        Dim theList As New List(Of String)
+        UI(Sub()
+               For Each theRow As ListViewItem In theListView.Items
+                   theList.Add(theRow.Text)
+               Next
+           End Sub)
+        If isSorted Then theList.Sort()
+        Return String.Join(",", theList)
+    End Function
+
     Public Function LogHas(ByVal theText As String) As Boolean
         Return ConnectionLog().Contains(theText)
     End Function

@@ -169,15 +169,7 @@ Public Class ProxyAndAutoSayTests
 
                     ' The Bans tab lists the proxy's bans, as each status reply brings them.
                     ShowTab(Window.listViewBans)
-                    Dim theTitles = Function()
-                                        Dim theList As New List(Of String)
-                                        UI(Sub()
-                                               For Each theRow As ListViewItem In Window.listViewBans.Items
-                                                   theList.Add(theRow.Text)
-                                               Next
-                                           End Sub)
-                                        Return String.Join(",", theList)
-                                    End Function
+                    Dim theTitles = Function() RowTitles(Window.listViewBans)
                     Assert.True(WaitFor(Function() theTitles() = "held on the proxy"), theTitles())
 
                     Click(Window.buttonAddBan)

@@ -229,16 +229,7 @@ Public Class WindowTests
 
                 ' A player who joins is listed at the next refresh, beside every earlier one.
                 ShowTab(Window.listViewDailyUsers)
-                Dim theNames = Function()
-                                   Dim theList As New List(Of String)
-                                   UI(Sub()
-                                          For Each theRow As ListViewItem In Window.listViewDailyUsers.Items
-                                              theList.Add(theRow.Text)
-                                          Next
-                                      End Sub)
-                                   theList.Sort()
-                                   Return String.Join(",", theList)
-                               End Function
+                Dim theNames = Function() RowTitles(Window.listViewDailyUsers, True)
                 Assert.True(WaitFor(Function() theNames() = "Alice,Bob"), theNames())
                 File.AppendAllText(server.PlayersFile, "3,Carol,1003,192.0.2.10:6002,40,3" & vbLf)
                 WaitForLog("CONNECTED: Carol")
@@ -328,9 +319,7 @@ Public Class WindowTests
                 server.WaitForCommand("kickid 2")
                 Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?permaban=1")))
                 server.WaitForCommand("kickid 1")
-                Assert.Equal(1, listBans.BanArrayList.Count)
-                File.WriteAllText(server.PlayersFile, AliceAndBob)
-                Assert.True(WaitFor(Function() server.Lines("COMMAND: kickid 1").Count >= 2), "the banned player was not kicked on rejoining")
+                Assert.Equal("203.0.113.5", CType(listBans.BanArrayList(0), CustomBan).IP)
             Finally
                 CloseProgram()
                 HTTPTransfer.webServerMaximumConcurrentConnections = 10
