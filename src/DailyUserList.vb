@@ -55,9 +55,7 @@ Public Class DailyUserList
             theDailyUser.Domain = theUser.Domain
             theDailyUser.ProfileID = theUser.ProfileID
             theDailyUser.LastActive = Now.Ticks
-            ' A new entry sets IsDailyUserUpdated too, so the list view shows it.
             _ListDailyUsers.Add(theUser.ProfileID, theDailyUser)
-            IsDailyUserUpdated = True
         Else
             'Dont override a good name (we found the user)
             If theDailyUser.UserName.IndexOf("Nomad") = 0 And theUser.Name <> "Nomad" And theUser.Name <> "" Then
@@ -70,8 +68,9 @@ Public Class DailyUserList
                 End If
             End If
             theDailyUser.LastActive = Now.Ticks
-            IsDailyUserUpdated = True
         End If
+        ' A new entry and an update alike flag the list view for a rebuild.
+        IsDailyUserUpdated = True
     End Sub
     'Remove users in the LIST that have not been active
     Public Sub PruneDailyUsers()

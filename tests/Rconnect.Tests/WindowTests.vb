@@ -268,8 +268,9 @@ Public Class WindowTests
     Private Function PageOf(ByVal theReply As Byte()) As Byte()
         Dim theText As String = Text.Encoding.ASCII.GetString(theReply)
         Assert.StartsWith("HTTP/1.1 200 ", theText)
-        Dim theBody(theReply.Length - theText.IndexOf(vbCrLf & vbCrLf) - 5) As Byte
-        Array.Copy(theReply, theText.IndexOf(vbCrLf & vbCrLf) + 4, theBody, 0, theBody.Length)
+        Dim theBodyStart As Integer = theText.IndexOf(vbCrLf & vbCrLf) + 4
+        Dim theBody(theReply.Length - theBodyStart - 1) As Byte
+        Array.Copy(theReply, theBodyStart, theBody, 0, theBody.Length)
         Return theBody
     End Function
 
