@@ -81,18 +81,18 @@ Public Class WindowTests
     <Fact>
     Public Sub Job07_DownloadNowImportsNewBansAndSkipsHeldOnes()
         Dim theFolder As String = NewFolder()
-        File.WriteAllText(Path.Combine(theFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>held</Title><IP>203\.0\.113\.5</IP><ProfileID>1001</ProfileID></rconnectBanEntry></rconnectBans>")
+        File.WriteAllText(Path.Combine(theFolder, "RconnectBans.xml"), "<rconnectBans><rconnectBanEntry><Title>held</Title><IP>203\.0\.113\.5</IP><ProfileID>1001</ProfileID></rconnectBanEntry><rconnectBanEntry><Title>by name</Title><UserName>Dora</UserName></rconnectBanEntry></rconnectBans>")
         StartProgram(theFolder)
         Try
-            ' The URL is typed on the Ban Download tab; bans with no domain or ID are new.
+            ' The URL is typed on the Ban Download tab; no empty IP, domain or ID matches a held ban.
             ClickAndAnswer(Window.buttonBanDownloadNow, Nothing, Sub() Window.textBoxAutomaticBanDownloadURL.Text = ServePage(
                 "<html><rconnectBanEntry><Title>same IP</Title><IP>203\.0\.113\.5</IP></rconnectBanEntry>" &
                 "<rconnectBanEntry><Title>new one</Title><IP>192\.0\.2\.1</IP><Reason>downloaded</Reason></rconnectBanEntry>" &
                 "<rconnectBanEntry><Title>by domain</Title><Domain>b.example</Domain></rconnectBanEntry></html>"))
             AnswerDialog()
-            Assert.Equal(3, listBans.BanArrayList.Count)
-            Assert.Equal("downloaded", CType(listBans.BanArrayList(1), CustomBan).Reason)
-            Assert.Equal("by domain", CType(listBans.BanArrayList(2), CustomBan).Title)
+            Assert.Equal(4, listBans.BanArrayList.Count)
+            Assert.Equal("downloaded", CType(listBans.BanArrayList(2), CustomBan).Reason)
+            Assert.Equal("by domain", CType(listBans.BanArrayList(3), CustomBan).Title)
 
             UI(Sub() Window.textBoxAutomaticBanDownloadURL.Text = "http://127.0.0.1:" & FreePort() & "/bans.html")
             Assert.Equal(-1, downloadBans())
