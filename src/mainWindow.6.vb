@@ -167,14 +167,12 @@ Partial Public Class mainWindow
                     Dim dailyUsersSearch As String
                     Dim currentEntries As Integer = 0
                     Dim searchMatchedCriteria As Boolean = False
-                    Dim dailyUsersSelIndex As Integer = -1
+                    Dim dailyUsersSelProfileID As String = Nothing
 
                     dailyUsersSearch = textBoxDailyUsersSearch.Text
-                    'Preserve the selected user. Then show it again
+                    'Preserve the selected user, by the profile ID in column 3. Then show it again
                     If listViewDailyUsers.SelectedItems.Count > 0 Then
-                        ' Selection is kept by row position, not by user. If entries shift, the
-                        ' same position may now hold a different user.
-                        dailyUsersSelIndex = listViewDailyUsers.SelectedItems.Item(0).Index
+                        dailyUsersSelProfileID = listViewDailyUsers.SelectedItems.Item(0).SubItems(3).Text
                     End If
                     'Add all of the users on the list to the listview .... then call a procedure to "select" a certain entry based on the oldest
                     SyncLock (Core.lockDailyUsers)
@@ -233,8 +231,10 @@ Partial Public Class mainWindow
                         Next
                     End If
 
-                    'Reset the user selection, if it is not too high
-                    If dailyUsersSelIndex > -1 And dailyUsersSelIndex < listViewDailyUsers.Items.Count() Then listViewDailyUsers.Items.Item(dailyUsersSelIndex).Selected = True
+                    'Reset the user selection on the row that now holds the same user
+                    For Each aDailyUserItem As ListViewItem In listViewDailyUsers.Items
+                        aDailyUserItem.Selected = String.Equals(aDailyUserItem.SubItems(3).Text, dailyUsersSelProfileID)
+                    Next
 
                     ' Sorted by last activity, oldest first, after the selection has been
                     ' restored, so the selected row moves with its item.

@@ -231,9 +231,14 @@ Public Class WindowTests
                 ShowTab(Window.listViewDailyUsers)
                 Dim theNames = Function() RowTitles(Window.listViewDailyUsers, True)
                 Assert.True(WaitFor(Function() theNames() = "Alice,Bob"), theNames())
-                File.AppendAllText(server.PlayersFile, "3,Carol,1003,192.0.2.10:6002,40,3" & vbLf)
+                ' The selected user stays selected when the rows are rebuilt for a later join, which
+                ' the list holds in another order than the rows.
+                UI(Sub() Window.listViewDailyUsers.FindItemWithText("Alice").Selected = True)
+                Thread.Sleep(1000)
+                File.AppendAllText(server.PlayersFile, "3,Carol,1004,192.0.2.10:6002,40,3" & vbLf)
                 WaitForLog("CONNECTED: Carol")
                 Assert.True(WaitFor(Function() theNames() = "Alice,Bob,Carol", 5), theNames())
+                Assert.Equal("Alice", Window.Invoke(Function() Window.listViewDailyUsers.SelectedItems(0).Text))
                 Click(Window.buttonClearDailyUserList)
                 Assert.True(WaitFor(Function() theNames() = "", 5), theNames())
             Finally
