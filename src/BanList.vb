@@ -48,6 +48,7 @@ Public Class BanList
 
     Public Sub clearAllBans()
         _banArrayList.Clear()
+        _bansLastChanged = Now.Ticks
     End Sub
 
     Public Sub addBan(ByVal theBan As CustomBan)

@@ -26,6 +26,7 @@ Public Class CommandLineCommand
         _TheFullCommandLine = ""
         _TheCommand = ""
         _TheParamsStr = ""
+        _TheParamsArr = New String() {}
         _IsRconnectCommand = False
     End Sub
 

@@ -325,7 +325,8 @@ Public Class Core
 
         doServerConnectCrysisResult = False
 
-        'OPEN SERVER CONNECTION
+        'OPEN SERVER CONNECTION, CLOSING THE ONE OF AN EARLIER ATTEMPT
+        If Not ServerConnection.serverTcpClient Is Nothing Then ServerConnection.serverTcpClient.Close()
         ServerConnection.serverTcpClient = New TcpClient(ServerConnection.httpServerAddress, ServerConnection.httpServerPort)
 
         doServerConnectCrysisResult = True
@@ -1427,6 +1428,7 @@ FindNoobRepeat:
                  ((Now.Ticks - ServerConnection.theServerStatusLastUpdate) / 10000000) > theStatusRefreshInterval Then
                     'NORMAL STATUS REFRESH. DONE THROUGH THE GET STATUS FUNCTION
                     getServerStatusCommandData(False)
+                    ServerConnection.theServerQueueReturn = ServerConnection.theServerStatusText
                     ServerConnection.theServerQueueCommand = ""
 
                 ElseIf ServerConnection.theServerQueueCommand = "status" Then
@@ -2945,8 +2947,8 @@ FindNoobRepeat:
                 If secondName = "" Then
                     theOffsetInfo = theStatusText.IndexOf(vbLf, theOffset, theStatusText.Length - theOffset, StringComparison.OrdinalIgnoreCase)
                     If theOffsetInfo = -1 Then
-                        getNextStatusOffset = theStatusText.Substring(theOffset, theStatusText.Length - theOffset - 1)
-                        theOffset = theStatusText.Length - theOffset - 1
+                        getNextStatusOffset = theStatusText.Substring(theOffset)
+                        theOffset = theStatusText.Length
                     Else
                         getNextStatusOffset = theStatusText.Substring(theOffset, theOffsetInfo - theOffset)
                         theOffset = theOffsetInfo
@@ -3137,7 +3139,7 @@ FindNoobRepeat:
             End If
 
 
-            If (ServerConnection.keepConnectionLog = True And connectionLogAction = 2) AndAlso (theClientStream.CanWrite = True And queueConnectionLog.Count > 0) Then
+            If connectionLogAction = 2 AndAlso (theClientStream.CanWrite = True And queueConnectionLog.Count > 0) Then
 
                 'READ A BATCH OF LINES OUT OF THE QUEUE AND CONCATENATE THEM.
                 'AT LEAST A WRITE IS BETTER THAN JUST EVERY LINE
@@ -3236,7 +3238,7 @@ FindNoobRepeat:
                     Catch ex As Exception
                         theErrorStr = "SERVER LOGFILE: Unable to open server logfile; " & ex.Message
                         updateConnectionStatusLog(theErrorStr)
-                        theClientStreamCrysisLog.Close()
+                        If Not theClientStreamCrysisLog Is Nothing Then theClientStreamCrysisLog.Close()
                     End Try
 
                     If fileAvailable = False And isSaveInGameChatLogToDisk = True Then
@@ -3267,7 +3269,7 @@ FindNoobRepeat:
 
                         Catch ex As Exception
                             updateConnectionStatusLog("CHAT LOGFILE: Unable to open chat logfile; " & ex.Message)
-                            theClientStreamCrysisLog.Close()
+                            If Not theCrysisChatClientLog Is Nothing Then theCrysisChatClientLog.Close()
                         End Try
                     End If
 

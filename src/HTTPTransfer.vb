@@ -161,7 +161,7 @@ Public Class HTTPTransfer
                 If _HostAddress <> "" Then
                     HTTPStatusFound = _HostAddress.LastIndexOf(":")
                     If (HTTPStatusFound <> -1) And (HTTPStatusFound < _HostAddress.Length) Then   'A Value Is Found
-                        _HostPort = _HostAddress.Substring(HTTPStatusFound + 1)
+                        Int32.TryParse(_HostAddress.Substring(HTTPStatusFound + 1), _HostPort)    'A Host Without A Numeric Port Leaves No Port
                     End If
                 End If
 
@@ -590,13 +590,13 @@ Public Class HTTPTransfer
         Loop
 
         _ContentLength = totalBufferSize - _HeaderText.Length    'Resize To Match Data
-        If Not _BinaryTransfer Then
+        If Not _BinaryTransfer And GetHeaderItem("Content-Encoding") <> "gzip" Then    'GZip Content Is Read As Binary, Then Decompressed To Text
 
             _ContentText = Encoding.ASCII.GetString(myBytes, _HeaderText.Length, _ContentLength)
 
         Else
 
-            _ContentBinary = New Byte(_ContentLength) {}     'Resize To Match Data
+            _ContentBinary = New Byte(_ContentLength - 1) {}     'Resize To Match Data
             Array.ConstrainedCopy(myBytes, _HeaderText.Length, ContentBinary, 0, _ContentLength)  'Copy Binary Data
 
         End If
@@ -668,8 +668,6 @@ Public Class HTTPTransfer
             sB.Append(ControlChars.CrLf)
         End If
 
-        If _HTTPErrorCode = 302 Then sB.Append("Location: " & _URL & ControlChars.CrLf)
-
         sB.Append("Accept: *" & ControlChars.CrLf)
 
         GenerateCommonHeader(sB)   'Generate The Rest Of The Header
@@ -681,6 +679,7 @@ Public Class HTTPTransfer
 
         Dim sB As New StringBuilder
         sB.Append("HTTP/" & _Version & " " & _HTTPErrorCode.ToString & " " & HTTPErrorMsg & ControlChars.CrLf)
+        If _HTTPErrorCode = 302 Then sB.Append("Location: " & _URL & ControlChars.CrLf)
 
         GenerateCommonHeader(sB)
 
@@ -851,6 +850,7 @@ Public Class HTTPTransfer
                                     myHTTP = New HTTPTransfer(webServerTCPListener.AcceptTcpClient) 'This creates an instance of a new web client.
                                     If Not myHTTP Is Nothing Then
                                         'Give The Client 10 Seconds To Start Talking, Prevent Browsers From Connecting And Not Initiating Communication
+                                        idleTimer = Now.Ticks   'The 10 Seconds Start With The Connection
                                         Do While Not isAppClosing And Not myHTTP.TheTCPStream.DataAvailable And webServerIsEnabled And ((Now.Ticks - idleTimer) / 10000000 < 10)
                                             Threading.Thread.Sleep(1)   'WACK A MOLE!
                                         Loop
@@ -875,6 +875,7 @@ Public Class HTTPTransfer
                     myHTTP.GetHTTPReply() 'Read The Incoming HTTP Request
                     If myHTTP.Mode = "POST" Then myHTTP.WebServerProcessPostForm() 'Carry Out The Form, Then Answer With The Page It Was Posted To
                     filePath = webServerRootFolder & myHTTP.LocalPath   'Find The Local Storage Of The File
+                    Dim isAboveRoot As Boolean = Array.IndexOf(myHTTP.LocalPath.Split("\"c), "..") <> -1   'A Parent Folder Segment Would Leave The Root Folder
 
                     If myHTTP.IsDirectory Then  'We Are Looking At A Directory
                         If System.IO.Directory.Exists(filePath) And System.IO.File.Exists(filePath & "\" & webServerDefaultFileName) Then
@@ -883,16 +884,16 @@ Public Class HTTPTransfer
                         End If
                     End If
 
-                    If System.IO.Directory.Exists(filePath) And myHTTP.IsDirectory Then    'Detect If File Is A Directory, Create Directory List And Send It
+                    If System.IO.Directory.Exists(filePath) And myHTTP.IsDirectory And Not isAboveRoot Then    'Detect If File Is A Directory, Create Directory List And Send It
                         tcpIP = ""  'Clear Unused Variables
                         myHTTP.HTTPErrorCode = 200
                         myHTTP.LocalPath = filePath
                         myHTTP.WebServerGenerateDirectoryContent()
                         myHTTP.StartHTTPTransfer()
 
-                    ElseIf Not System.IO.File.Exists(filePath) Then ' Detect If File Is Missing, Issue 404 Error
+                    ElseIf Not System.IO.File.Exists(filePath) Or isAboveRoot Then ' Detect If File Is Missing Or Outside The Root Folder, Issue 404 Error
 
-                        If System.IO.Directory.Exists(filePath & "\") Then
+                        If System.IO.Directory.Exists(filePath & "\") And Not isAboveRoot Then
                             myHTTP.URL += "/"
                             myHTTP.HTTPErrorCode = 302
                         Else
@@ -917,7 +918,6 @@ Public Class HTTPTransfer
                             If myHTTP.LastModified <> System.IO.File.GetLastWriteTimeUtc(filePath) Then
                                 myHTTP.HTTPErrorCode = 200
                                 myHTTP.LocalPath = filePath
-                                myHTTP.ContentBinary = New Byte() {}    'Only The File's Bytes Follow The Header
                                 myHTTP.ContentLength = myFileLength
                                 myHTTP.LastModified = System.IO.File.GetLastWriteTimeUtc(filePath)
 
@@ -939,6 +939,7 @@ Public Class HTTPTransfer
                         myHTTP.StartHTTPTransfer()
 
                         If myHTTP.HTTPErrorCode = 200 Then myHTTP.SendFileStream(theFS)
+                        If Not theFS Is Nothing Then theFS.Close()
 
                     End If
 
@@ -998,14 +999,14 @@ Public Class HTTPTransfer
         'Handle In-Game Chat Retrieval
         If _ContentText.IndexOf("<rconnect:ingamechat>") <> -1 Then
             SyncLock lockChatLog
-                _ContentText.Replace("<rconnect:ingamechat>", "")
+                _ContentText = _ContentText.Replace("<rconnect:ingamechat>", "")
             End SyncLock
         End If
 
         'Handle Connection Log Retrieval
         If _ContentText.IndexOf("<rconnect:connectionlog>") <> -1 Then
             SyncLock lockChatLog
-                _ContentText.Replace("<rconnect:connectionlog>", "")
+                _ContentText = _ContentText.Replace("<rconnect:connectionlog>", "")
             End SyncLock
         End If
 
@@ -1078,6 +1079,8 @@ Public Class HTTPTransfer
             End SyncLock
 
             _ContentText = _ContentText.Substring(0, tagFound1) & outputSB.ToString & _ContentText.Substring(tagFound2 + 22)  'Strip The Proper Section From The Text File
+            tagFound2 = tagFound1 + outputSB.Length - 1   'The Next Block Lies After This Output
+            outputSB.Length = 0   'Each Block Gets Its Own Output
 
         Loop    'Loop Until There Are No More Tags To Process
 
@@ -1120,6 +1123,8 @@ Public Class HTTPTransfer
             End SyncLock
 
             _ContentText = _ContentText.Substring(0, tagFound1) & outputSB.ToString & _ContentText.Substring(tagFound2 + 19)  'Strip The Proper Section From The Text File
+            tagFound2 = tagFound1 + outputSB.Length - 1   'The Next Block Lies After This Output
+            outputSB.Length = 0   'Each Block Gets Its Own Output
 
         Loop    'Loop Until There Are No More Tags To Process
 
@@ -1175,17 +1180,18 @@ Public Class HTTPTransfer
         URL = SData.Split("?"c)(0)  'The Page The Form Was Posted To
         Dim SPos As Object = SData.IndexOf("kick=")
         If SPos <> -1 Then
-            sendCommandToQueue("kickid " & SData.Substring(CInt(SPos + 5)))
+            sendCommandToQueue("kickid " & CInt(Val(SData.Substring(CInt(SPos + 5)))))   'Only The Slot Number Goes Into The Command
             Exit Sub
         End If
         SPos = SData.IndexOf("permaban=")
         If SPos <> -1 Then
-            Dim BanTarget As ConnectedUser = theServerConnection.getUserBySlotID(SData.Substring(CInt(SPos + 9)))
+            Dim BanTarget As ConnectedUser = theServerConnection.getUserBySlotID(CInt(Val(SData.Substring(CInt(SPos + 9)))))
+            If BanTarget Is Nothing Then Exit Sub   'The Player Has Left The Server
             Dim BanNow As CustomBan = New CustomBan(BanTarget)
             BanNow.IsMatchAll = False
             BanTarget.banThisUser(BanNow)
             listBans.addBan(BanNow)
-            sendCommandToQueue("kickid " & SData.Substring(CInt(SPos + 9)))
+            sendCommandToQueue("kickid " & BanTarget.SlotID)
             Exit Sub
         End If
     End Sub

@@ -35,14 +35,14 @@ Public Class ListViewComparer : Implements IComparer
             ' Both values must be numeric to compare numerically: "9" then sorts before "10",
             ' whereas text order would put "10" first.
             If IsNumeric(string_x) And IsNumeric(string_y) = True Then
-                Return Val(string_x).CompareTo(Val(string_y))
+                Return CDbl(string_x).CompareTo(CDbl(string_y))
             Else
                 Return String.Compare(string_x, string_y)
             End If
         Else
             If IsNumeric(string_x) And IsNumeric(string_y) = True Then
                 ' Descending order swaps the operands instead of negating the result.
-                Return Val(string_y).CompareTo(Val(string_x))
+                Return CDbl(string_y).CompareTo(CDbl(string_x))
             Else
                 Return String.Compare(string_y, string_x)
             End If

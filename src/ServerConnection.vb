@@ -167,10 +167,11 @@ Public Class ServerConnection
         'which will affect all user pings
         Dim countLaggingUser As Int16 = 0
         Dim theCount As Integer = 0
-        ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. The body runs only while
-        ' fewer than 5 seconds have passed since serverLagLastTime.
-        If (Now.Ticks - serverLagLastTime) / 10000000 < 5 Then
+        ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. The body runs once 5 seconds
+        ' have passed since serverLagLastTime.
+        If (Now.Ticks - serverLagLastTime) / 10000000 >= 5 Then
             'calculate the lag every 5 seconds
+            serverLagLastTime = Now.Ticks
             For Each theUser As ConnectedUser In listConnectedUsers
                 ' A ping equal to the maximum also counts as lagging.
                 If theUser.CurrentPing >= theCrysisServerMaxPing Then
@@ -179,7 +180,7 @@ Public Class ServerConnection
             Next
 
             'if 80% or more of players are lagging, then the server is lagging
-            If countLaggingUser >= Convert.ToInt16(statusServerCurrentPlayers * 0.8) Then
+            If countLaggingUser > 0 And countLaggingUser >= Convert.ToInt16(statusServerCurrentPlayers * 0.8) Then
                 isServerLagged = True
             Else
                 isServerLagged = False

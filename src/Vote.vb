@@ -44,7 +44,7 @@ Public Class Vote
         Me._VotePercentNeeded = VotePercentDefault
         Me._VoteTimeout = VoteTimeoutDefault
         ' The default 60 s gives 60 * 10,000,000 = 600,000,000 ticks after the start.
-        Me._VoteTimeEnd = Me._VoteTimeStart + Me._VoteTimeout * 10000000
+        Me._VoteTimeEnd = Me._VoteTimeStart + Me._VoteTimeout * 10000000L
         'minimum count of votes required for a win
         Me._VotesNeededMinimum = VotesNeededMinimumDefault
 
@@ -82,7 +82,7 @@ Public Class Vote
         Set(ByVal value As Long)
             Me._VoteTimeStart = value
             ' The end always follows the start, using whatever timeout is current.
-            Me._VoteTimeEnd = value + Me._VoteTimeout * 10000000
+            Me._VoteTimeEnd = value + Me._VoteTimeout * 10000000L
         End Set
     End Property
     '$ VoteTimeEnd - (long) 

@@ -87,7 +87,7 @@ Partial Public Class mainWindow
         theDialog.ShowNewFolderButton = True
         theDialog.Description = "Select the web server root folder:"
 
-        If textBoxServerRootDirectory.Text <> "" Then
+        If textBoxWebServerRootFolder.Text <> "" Then
             If Directory.Exists(textBoxWebServerRootFolder.Text) Then
                 theDialog.SelectedPath = textBoxWebServerRootFolder.Text
             End If

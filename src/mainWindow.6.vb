@@ -201,6 +201,8 @@ Partial Public Class mainWindow
                                     dailyUserProfileID = "Local"
                                 ElseIf aDailyUser.ProfileID >= 0 Then
                                     dailyUserProfileID = aDailyUser.ProfileID.ToString
+                                Else
+                                    dailyUserProfileID = ""
                                 End If
 
                                 'Add a blank entry to the listViewDailyUsers if it does not exist (note it is added to the end)

@@ -173,7 +173,6 @@ Partial Public Class mainWindow
         Me.textBoxAutomaticBanDownloadInterval.Text = AutomaticBanDownloadInterval.ToString
 
         Me.labelAutomaticBanDownloadLastUpdate.Text = ""
-        AutomaticBanDownloadLastUpdate = Now.Ticks
         Me.labelAutomaticBanDownloadLastUpdate.Text = "Last download: " & (New DateTime(AutomaticBanDownloadLastUpdate).ToLocalTime)
         If Not Me.labelAutomaticBanDownloadLastUpdate.Text = "" Then Me.labelAutomaticBanDownloadLastUpdate.Text &= ", "
         ' The interval is in minutes and a tick is 100 ns, so minutes * 60 * 10,000,000 gives

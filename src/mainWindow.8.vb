@@ -135,11 +135,11 @@ Partial Public Class mainWindow
     End Sub
 
     ''' <summary>
-    ''' Values are assigned one by one. A non-numeric or out-of-range entry in a numeric box throws
-    ''' at its conversion, so the settings before it keep their new values, the rest do not, and
-    ''' nothing is written to XML.
+    ''' Values are assigned one by one. A non-numeric or out-of-range entry in a numeric box fails
+    ''' at its conversion and keeps its previous value; the rest are still taken and written to XML.
     ''' </summary>
     Private Sub buttonSaveServerSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonSaveServerSettings.Click
+        On Error Resume Next
         'We do not update the server data here, because in order to update, the user must
         'disconnect/reconnect to make changes take. However, we DO update *some* values here
         'as they depend on the XML output from the control server. These include max players
@@ -366,7 +366,7 @@ Partial Public Class mainWindow
         Dim selectedUserSlotID As ListViewItem
 
         If listViewUsers.SelectedItems.Count > 0 And listViewUsers.Items.Count > 0 Then
-            buttonUserBan.Enabled = False
+            buttonPunkbusterBan.Enabled = False
             Dim banUserNameStr As String
 
             'We have to start with a username list
@@ -390,7 +390,7 @@ Partial Public Class mainWindow
                 Next
                 MsgBox("PUNKBUSTER BANNED USER(S): " & banUserNameStr & " REASON: " & theUserBanReason)
             End If
-            buttonUserBan.Enabled = True
+            buttonPunkbusterBan.Enabled = True
         End If
     End Sub
 

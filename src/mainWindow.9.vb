@@ -3,7 +3,7 @@ Partial Public Class mainWindow
 
     Private Sub textBoxAntiLag_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBoxAntiLag.TextChanged
         ' Any nonzero anti-lag value ticks the checkbox, and zero unticks it.
-        If CDbl(Me.textBoxAntiLag.Text) <> 0 Then
+        If Val(Me.textBoxAntiLag.Text) <> 0 Then
             Me.checkBoxAntiLagEnabled.Checked = True
         Else
             Me.checkBoxAntiLagEnabled.Checked = False
@@ -221,9 +221,9 @@ Partial Public Class mainWindow
         End If
     End Sub
     Private Sub textBoxAllowedConnectTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBoxAllowedConnectTime.TextChanged
-        ' Any nonzero allowed connect time ticks the slow-connect checkbox. The text is read as
-        ' Int16.
-        Me.checkBoxSlowConnect.Checked = Not Convert.ToInt16(Me.textBoxAllowedConnectTime.Text) = 0
+        ' Any nonzero allowed connect time ticks the slow-connect checkbox. Empty or non-numeric
+        ' text counts as zero.
+        Me.checkBoxSlowConnect.Checked = Not Val(Me.textBoxAllowedConnectTime.Text) = 0
     End Sub
     Private Sub checkBoxSlowConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxSlowConnect.Click
         ' Ticking sets 180 and unticking sets 0. These values keep the TextChanged rule consistent
@@ -353,7 +353,7 @@ Partial Public Class mainWindow
     End Sub
     Private Sub textBoxGUIAutoRefreshInterval_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textBoxGUIAutoRefreshInterval.TextChanged
         ' Zero or a negative value unticks the checkbox.
-        Me.checkBoxGUIRefresh.Checked = CDbl(Me.textBoxGUIAutoRefreshInterval.Text) > 0
+        Me.checkBoxGUIRefresh.Checked = Val(Me.textBoxGUIAutoRefreshInterval.Text) > 0
     End Sub
     Private Sub comboBoxRconMasterAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboBoxRconMasterAddress.TextChanged
     End Sub

@@ -70,8 +70,17 @@ Public Class ServerTests
                 Click(Window.buttonCrysisServerSendSay)
                 server.WaitForCommand("sv_say hello all")
                 Assert.Contains("** Server: hello all **", File.ReadAllText(server.LogFile))
+
+                ' Without the active monitor, "status" fetches the status once the poll interval has passed.
+                isActiveServerMonitor = False
+                theStatusRefreshInterval = 1
+                Thread.Sleep(1500)
+                Click(Window.buttonSendCommand, Sub() Window.textBoxSendCommand.Text = "status")
+                WaitForLog("name: Alice")
             Finally
                 CloseProgram()
+                isActiveServerMonitor = True
+                theStatusRefreshInterval = 5
             End Try
         End Using
     End Sub
@@ -119,6 +128,14 @@ Public Class ServerTests
                 File.WriteAllText(server.PlayersFile, AliceAndBob.Replace(",80,3", ",500,3"))
                 server.WaitForCommand("kickid 2")
                 WaitForLog("KICKED: 'Bob' (198.51.100.7 Profile: 1002 #2) Reason: High ping (")
+                Assert.False(server.Received("kickid 1"))
+
+                ' When all the players lag, the server lags: nobody is kicked. Lag is checked every 5 s.
+                Thread.Sleep(4000)
+                File.WriteAllText(server.PlayersFile, "1,Alice,1001,203.0.113.5:6000,250,3" & vbLf)
+                Thread.Sleep(6000)
+                File.WriteAllText(server.PlayersFile, "1,Alice,1001,203.0.113.5:6000,500,3" & vbLf)
+                Thread.Sleep(3000)
                 Assert.False(server.Received("kickid 1"))
             Finally
                 CloseProgram()

@@ -7,7 +7,7 @@ Imports System.Threading
 Public Class WindowTests
 
     <Fact>
-    Public Sub Job02_SettingsAreSavedShownAfterRestartAndNonNumericIsRefused()
+    Public Sub Job02_SettingsAreSavedShownAfterRestartAndNonNumericKeepsItsValue()
         Dim theFolder As String = NewFolder()
         Dim theSettingsFile As String = Path.Combine(theFolder, "RconnectSettings.xml")
         StartProgram(theFolder)
@@ -20,10 +20,17 @@ Public Class WindowTests
             Click(Window.buttonSaveServerSettings)
             Assert.Contains("<httpServerAddress>gameserver.example</httpServerAddress>", File.ReadAllText(theSettingsFile))
 
-            Dim theSaved As String = File.ReadAllText(theSettingsFile)
-            UI(Sub() Window.textBoxHttpPort.Text = "abc")
-            Assert.ThrowsAny(Of Exception)(Sub() Click(Window.buttonSaveServerSettings))
-            Assert.Equal(theSaved, File.ReadAllText(theSettingsFile))
+            ' A cleared number box unticks its check box; a non-numeric one keeps its value and the rest are saved.
+            UI(Sub()
+                   Window.textBoxAntiLag.Text = ""
+                   Window.textBoxAllowedConnectTime.Text = ""
+                   Window.textBoxGUIAutoRefreshInterval.Text = ""
+                   Assert.False(Window.checkBoxSlowConnect.Checked Or Window.checkBoxGUIRefresh.Checked)
+                   Window.textBoxHttpPort.Text = "abc"
+                   Window.textBoxServerAddress.Text = "gameserver2.example"
+               End Sub)
+            Click(Window.buttonSaveServerSettings)
+            Assert.Contains("<httpServerPort>64100</httpServerPort>", File.ReadAllText(theSettingsFile))
         Finally
             CloseProgram()
         End Try
@@ -33,7 +40,7 @@ Public Class WindowTests
         StartProgram(theFolder)
         Try
             UI(Sub()
-                   Assert.Equal("gameserver.example", Window.textBoxServerAddress.Text)
+                   Assert.Equal("gameserver2.example", Window.textBoxServerAddress.Text)
                    Assert.Equal("64100", Window.textBoxHttpPort.Text)
                    Assert.True(Window.checkBoxWarnBeforeBan.Checked)
                End Sub)
@@ -104,6 +111,12 @@ Public Class WindowTests
             Assert.Contains("<AutomaticBanDownloadEnabled>True</AutomaticBanDownloadEnabled>", theSettings)
             Assert.Contains("<AutomaticBanDownloadURL>http://127.0.0.1:", theSettings)
             Assert.Contains("<AutomaticBanDownloadInterval>5</AutomaticBanDownloadInterval>", theSettings)
+
+            ' Redrawing the tab leaves the time of the last download as it was.
+            Dim theLastDownload As Long = Now.AddMinutes(-10).Ticks
+            AutomaticBanDownloadLastUpdate = theLastDownload
+            UI(Sub() Window.mainWindowFormUpdate(1))
+            Assert.Equal(theLastDownload, AutomaticBanDownloadLastUpdate)
         Finally
             CloseProgram()
             AutomaticBanDownloadURL = ""
@@ -192,7 +205,7 @@ Public Class WindowTests
                                         Return theChat.Contains("hello there")
                                     End Function))
 
-                File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !kick Bob" & vbCrLf)
+                File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !kick" & vbCrLf & "CHAT Boss to ALL:" & vbCrLf & "   !kick Bob" & vbCrLf)
                 server.WaitForCommand("kickid 2")
                 File.AppendAllText(server.LogFile, "CHAT Boss to ALL:" & vbCrLf & "   !pban Alice ip" & vbCrLf &
                                                    "CHAT Boss to ALL:" & vbCrLf & "   !pban Alice name" & vbCrLf)
@@ -220,9 +233,15 @@ Public Class WindowTests
             StartProgram(theFolder)
             Try
                 updateConnectionStatusLog("BEFORE TICKING")
-                Click(Window.buttonSaveLogSettings, Sub() Window.checkBoxSaveConnectionLogToDisk.Checked = True)
+                Click(Window.buttonSaveLogSettings, Sub()
+                                                        Window.checkBoxSaveConnectionLogToDisk.Checked = True
+                                                        Window.checkBoxKeepConnectionLog.Checked = False
+                                                    End Sub)
                 updateConnectionStatusLog("FIRST ENTRY")
                 updateConnectionStatusLog("SECOND ENTRY")
+                ' Written to disk also when the log is not kept on screen.
+                Assert.True(WaitFor(Function() File.Exists(theLogFile) AndAlso File.ReadAllText(theLogFile).Contains("SECOND ENTRY")))
+                Click(Window.buttonSaveLogSettings, Sub() Window.checkBoxKeepConnectionLog.Checked = True)
                 ConnectTo(server.Port)
                 WaitForLog("CONNECTED: Bob")
                 Assert.True(WaitFor(Function() File.Exists(theLogFile) AndAlso File.ReadAllText(theLogFile).Contains("CONNECTED: Bob")))
@@ -256,10 +275,10 @@ Public Class WindowTests
     ''' <summary>
     ''' Sends one request with no keep-alive header and reads the reply until the server closes.
     ''' </summary>
-    Private Function Fetch(ByVal thePort As Integer, ByVal theRequest As String) As Byte()
+    Private Function Fetch(ByVal thePort As Integer, ByVal theRequest As String, Optional ByVal theHost As String = "127.0.0.1") As Byte()
         Using theClient As New TcpClient("127.0.0.1", thePort)
             theClient.ReceiveTimeout = 5000
-            Dim theBytes As Byte() = Text.Encoding.ASCII.GetBytes(theRequest & " HTTP/1.1" & vbCrLf & "Host: 127.0.0.1" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+            Dim theBytes As Byte() = Text.Encoding.ASCII.GetBytes(theRequest & " HTTP/1.1" & vbCrLf & "Host: " & theHost & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
             theClient.GetStream().Write(theBytes, 0, theBytes.Length)
             Dim theReply As New MemoryStream()
             theClient.GetStream().CopyTo(theReply)
@@ -282,9 +301,10 @@ Public Class WindowTests
     <Fact>
     Public Sub Job17_WebServerSettingsSavedAndPagesServedWithTagsAnd404()
         Dim theFolder As String = NewFolder()
-        Dim theRoot As String = NewFolder()
+        Dim theRoot As String = Directory.CreateDirectory(Path.Combine(theFolder, "web", "sub")).Parent.FullName
         Dim thePage As Byte() = Text.Encoding.ASCII.GetBytes("<p>4.104 True</p>")
         File.WriteAllText(Path.Combine(theRoot, "index.html"), "<p><rconnect:version> <rconnect:isconnected></p>")
+        File.WriteAllText(Path.Combine(theRoot, "players.html"), "<p><rconnect:playerloop>[<rconnect:playername>]</rconnect:playerloop>|<rconnect:playerloop>(<rconnect:playerslotid>)</rconnect:playerloop>")
         Dim thePicture(1023) As Byte
         Call New Random(7).NextBytes(thePicture)
         File.WriteAllBytes(Path.Combine(theRoot, "picture.png"), thePicture)
@@ -318,14 +338,28 @@ Public Class WindowTests
                     Assert.Equal(thePage, PageOf(Fetch(thePort, "GET /index.html")))
                 Next
                 Assert.StartsWith("HTTP/1.1 404 ", Text.Encoding.ASCII.GetString(Fetch(thePort, "GET /missing.html")))
+                Assert.StartsWith("HTTP/1.1 404 ", Text.Encoding.ASCII.GetString(Fetch(thePort, "GET /../RconnectSettings.xml")))
+                Assert.Contains(vbCrLf & "Location: /sub/" & vbCrLf, Text.Encoding.ASCII.GetString(Fetch(thePort, "GET /sub")))
+                Assert.Equal(thePage, PageOf(Fetch(thePort, "GET /index.html", "[::1]")))
+                Assert.Equal("<p>[Alice][Bob]|(1)(2)", Text.Encoding.ASCII.GetString(PageOf(Fetch(thePort, "GET /players.html"))))
                 Assert.Equal(thePicture, PageOf(Fetch(thePort, "GET /picture.png")))
+                ' The file is closed once it is sent.
+                Dim theOpenFiles As New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess().Id & "/fd") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                Assert.DoesNotContain("picture.png", Process.Start(theOpenFiles).StandardOutput.ReadToEnd())
 
                 ' A form posted to the page carries out its kick or permaban and gets the page back.
-                Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?kick=2")))
+                Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?kick=2&action=Kick")))
                 server.WaitForCommand("kickid 2")
+                Assert.False(server.Received("kickid 2&"))
+                Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?permaban=9")))
                 Assert.Equal(thePage, PageOf(Fetch(thePort, "POST /?permaban=1")))
                 server.WaitForCommand("kickid 1")
                 Assert.Equal("203.0.113.5", CType(listBans.BanArrayList(0), CustomBan).IP)
+
+                ' Stopped and started again, it serves again.
+                HTTPTransfer.WebServerToggle()
+                HTTPTransfer.WebServerToggle()
+                Assert.Equal(thePage, PageOf(Fetch(thePort, "GET /index.html")))
             Finally
                 CloseProgram()
                 HTTPTransfer.webServerMaximumConcurrentConnections = 10
