@@ -325,9 +325,10 @@ Public Class Core
 
         doServerConnectCrysisResult = False
 
-        'OPEN SERVER CONNECTION, CLOSING THE ONE OF AN EARLIER ATTEMPT
-        If Not ServerConnection.serverTcpClient Is Nothing Then ServerConnection.serverTcpClient.Close()
+        'OPEN SERVER CONNECTION, THEN CLOSE THE ONE OF AN EARLIER ATTEMPT
+        Dim theEarlierTcpClient As TcpClient = ServerConnection.serverTcpClient
         ServerConnection.serverTcpClient = New TcpClient(ServerConnection.httpServerAddress, ServerConnection.httpServerPort)
+        If Not theEarlierTcpClient Is Nothing Then theEarlierTcpClient.Close()
 
         doServerConnectCrysisResult = True
 
