@@ -456,7 +456,7 @@ Public Class HTTPTransfer
 
                 _TheTCPClient = New TcpClient(_HostAddress, _HostPort)  'Connects To The Server, VERY IMPORTANT
                 Dim startTransfer As Int64 = Now.Ticks
-                Do While (Not isAppClosing) And (Not _TheTCPClient.Connected) And ((Now.Ticks - startTransfer) / 10000000 < connectionInitTimeout)    'Wait Until Connection Is Started, May 9, 2009
+                Do While (Not isAppClosing) And (Not _TheTCPClient.Connected) And ((Now.Ticks - startTransfer) / TimeSpan.TicksPerSecond < connectionInitTimeout)    'Wait Until Connection Is Started, May 9, 2009
                     Threading.Thread.Sleep(1)
                 Loop
 
@@ -517,7 +517,7 @@ Public Class HTTPTransfer
         If _TheTCPStream Is Nothing Then Exit Sub    'No Connection Was Made, Nothing To Read
 
         'Wait Until The Connection Is Active And There Is Data Waiting
-        Do While (_TheTCPClient.Connected) And (Not isAppClosing) And Not (_TheTCPStream.DataAvailable) And ((Now.Ticks - HTTPTransferTime) / 10000000 < headerTransferTimeout)
+        Do While (_TheTCPClient.Connected) And (Not isAppClosing) And Not (_TheTCPStream.DataAvailable) And ((Now.Ticks - HTTPTransferTime) / TimeSpan.TicksPerSecond < headerTransferTimeout)
             Threading.Thread.Sleep(1)
         Loop
 
@@ -528,7 +528,7 @@ Public Class HTTPTransfer
         Do
 
             If (Not _TheTCPClient.Connected) Or isAppClosing Then Exit Do
-            If (Now.Ticks - HTTPTransferTime) / 10000000 > headerTransferTimeout Then Exit Do
+            If (Now.Ticks - HTTPTransferTime) / TimeSpan.TicksPerSecond > headerTransferTimeout Then Exit Do
 
             If _TheTCPStream.DataAvailable Then
 
@@ -565,7 +565,7 @@ Public Class HTTPTransfer
         Do While totalBufferSize < (_ContentLength + _HeaderText.Length)
 
             If (Not _TheTCPClient.Connected) Or isAppClosing Then Exit Do
-            If (Now.Ticks - HTTPTransferTime) / 10000000 > contentTransferTimeout Then Exit Do
+            If (Now.Ticks - HTTPTransferTime) / TimeSpan.TicksPerSecond > contentTransferTimeout Then Exit Do
 
             If _TheTCPStream.DataAvailable Then
 
@@ -643,7 +643,7 @@ Public Class HTTPTransfer
 
         Dim startTimer As Int64 = Now.Ticks
 
-        Do Until isAppClosing Or (Not theTCPClient.Connected) Or ((Now.Ticks - startTimer) / 10000000 > 5)
+        Do Until isAppClosing Or (Not theTCPClient.Connected) Or ((Now.Ticks - startTimer) / TimeSpan.TicksPerSecond > 5)
             Threading.Thread.Sleep(1)   'Spin Wheels, Baby
         Loop
 
@@ -691,7 +691,7 @@ Public Class HTTPTransfer
 
     Public Sub GenerateCommonHeader(ByVal theOutputSB As StringBuilder)
 
-        theOutputSB.Append("Server: Rconnect/" & (4.104D).ToString & ControlChars.CrLf)
+        theOutputSB.Append("Server: Rconnect/" & rconnectVersion.ToString & ControlChars.CrLf)
         If (_ContentType <> "") And (_ContentLength > -1) Then theOutputSB.Append("Content-Type: " & _ContentType & ControlChars.CrLf)
         If _ContentLength > -1 Then theOutputSB.Append("Content-Length: " & ContentLength.ToString & ControlChars.CrLf)
 
@@ -784,7 +784,7 @@ Public Class HTTPTransfer
             End Try
 
             Dim startTime As Int64 = Now.Ticks
-            Do While (webServerActiveConnections > 0) And ((Now.Ticks - startTime) / 10000000 < 15)
+            Do While (webServerActiveConnections > 0) And ((Now.Ticks - startTime) / TimeSpan.TicksPerSecond < 15)
                 Threading.Thread.Sleep(1)
             Loop
 
@@ -826,7 +826,7 @@ Public Class HTTPTransfer
                 If Not myHTTP Is Nothing Then   'No Other Incoming Requests Found, Check This HTTP's KeepAlive
                     idleTimer = Now.Ticks
                     Do  'Wait Here While There Is No Data
-                        If isAppClosing Or Not webServerIsEnabled Or Not myHTTP.TheTCPClient.Connected Or ((Now.Ticks - idleTimer) / 10000000 >= webServerKeepAliveTimeout) Then
+                        If isAppClosing Or Not webServerIsEnabled Or Not myHTTP.TheTCPClient.Connected Or ((Now.Ticks - idleTimer) / TimeSpan.TicksPerSecond >= webServerKeepAliveTimeout) Then
                             myHTTP.Close()
                             myHTTP = Nothing
                             Exit Do
@@ -851,7 +851,7 @@ Public Class HTTPTransfer
                                     If Not myHTTP Is Nothing Then
                                         'Give The Client 10 Seconds To Start Talking, Prevent Browsers From Connecting And Not Initiating Communication
                                         idleTimer = Now.Ticks   'The 10 Seconds Start With The Connection
-                                        Do While Not isAppClosing And Not myHTTP.TheTCPStream.DataAvailable And webServerIsEnabled And ((Now.Ticks - idleTimer) / 10000000 < 10)
+                                        Do While Not isAppClosing And Not myHTTP.TheTCPStream.DataAvailable And webServerIsEnabled And ((Now.Ticks - idleTimer) / TimeSpan.TicksPerSecond < 10)
                                             Threading.Thread.Sleep(1)   'WACK A MOLE!
                                         Loop
                                         Exit Do
@@ -1030,7 +1030,7 @@ Public Class HTTPTransfer
         mySB.Replace("<rconnect:playercountmax>", ServerConnection.statusServerMaxPlayers.ToString)
         mySB.Replace("<rconnect:currentmap>", ServerConnection.statusServerLevelShortName)
         mySB.Replace("<rconnect:isconnected>", ServerConnection.isConnected.ToString)
-        mySB.Replace("<rconnect:version>", (4.104D).ToString)
+        mySB.Replace("<rconnect:version>", rconnectVersion.ToString)
 
         'Handle DNS LookupIP Tag
         Dim tagName As String = ""
