@@ -111,7 +111,7 @@ Public Class HTTPTransfer
 
             _HeaderText = Value     'Change The Header Text
             _IsValidHTTP = False    'Reset
-            Dim HTTPHeaderFound, HTTPStatusFound, HTTPStatusCode As Int32
+            Dim HTTPHeaderFound, HTTPStatusFound, HTTPStatusCodeEnd As Int32
             HTTPHeaderFound = 0
             '========================
             'Parse The Value
@@ -122,14 +122,14 @@ Public Class HTTPTransfer
 
                 HTTPHeaderFound = _HeaderText.IndexOf(ControlChars.CrLf)    'Find The End Of The Status Line
                 If HTTPHeaderFound = -1 Then Exit Property
-                Dim hTTPStatusLine As String = _HeaderText.Substring(0, HTTPHeaderFound)    'Create A New Sub String For The Status
-                HTTPStatusFound = hTTPStatusLine.IndexOf(" ")
+                Dim HTTPStatusLine As String = _HeaderText.Substring(0, HTTPHeaderFound)    'Create A New Sub String For The Status
+                HTTPStatusFound = HTTPStatusLine.IndexOf(" ")
                 If HTTPStatusFound = -1 Then Exit Property
-                _Version = hTTPStatusLine.Substring(5, HTTPStatusFound - 5)
+                _Version = HTTPStatusLine.Substring(5, HTTPStatusFound - 5)
 
-                HTTPStatusCode = hTTPStatusLine.IndexOf(" ", HTTPStatusFound + 1)
-                If HTTPStatusCode = -1 Then Exit Property
-                _HTTPErrorCode = hTTPStatusLine.Substring(HTTPStatusFound, HTTPStatusCode - HTTPStatusFound)
+                HTTPStatusCodeEnd = HTTPStatusLine.IndexOf(" ", HTTPStatusFound + 1)
+                If HTTPStatusCodeEnd = -1 Then Exit Property
+                _HTTPErrorCode = HTTPStatusLine.Substring(HTTPStatusFound, HTTPStatusCodeEnd - HTTPStatusFound)
 
                 Dim tempContentType As String = GetHeaderItem("Content-Type")
                 If tempContentType <> "" Then
@@ -503,12 +503,12 @@ Public Class HTTPTransfer
 
         _TransferException = Nothing    'Clear The Exception Because This Might Be A Repeat Attempt Due To Buggy Connections
 
-        Dim contentFound, buffer, bytesTransfered As Int32    'Create Temporary Variables
+        Dim contentFound, bytesRead, bytesTransfered As Int32    'Create Temporary Variables
         Dim HTTPTransferTime As Int64 = Now.Ticks
 
         contentFound = -1
         bytesTransfered = 0    'Reset Transfer Count
-        buffer = 0
+        bytesRead = 0
         Dim totalBufferSize As Int32 = 0
         Dim myBytes(32000) As Byte  'Create A New 32k Buffer
         _HeaderText = ""    'Ensure Header Text Is Blank
@@ -533,10 +533,10 @@ Public Class HTTPTransfer
             If _TheTCPStream.DataAvailable Then
 
                 Try
-                    buffer = _TheTCPStream.Read(myBytes, totalBufferSize, 32000 - totalBufferSize)
-                    If buffer > 0 Then
-                        _HeaderText += Encoding.ASCII.GetString(myBytes, totalBufferSize, buffer)  'Save Header Text
-                        totalBufferSize += buffer   'Add To Grand Total Of Bytes Read
+                    bytesRead = _TheTCPStream.Read(myBytes, totalBufferSize, 32000 - totalBufferSize)
+                    If bytesRead > 0 Then
+                        _HeaderText += Encoding.ASCII.GetString(myBytes, totalBufferSize, bytesRead)  'Save Header Text
+                        totalBufferSize += bytesRead   'Add To Grand Total Of Bytes Read
                         HTTPTransferTime = Now.Ticks
                     End If
                 Catch tcpErr As Exception
@@ -572,11 +572,11 @@ Public Class HTTPTransfer
                 Try
                     If _ContentLength < 1 Then
                         If totalBufferSize + 32000 > myBytes.Length Then ReDim Preserve myBytes(totalBufferSize + 32000)  'Increase Buffer Size To Match Amount Of Data To Read
-                        buffer = _TheTCPStream.Read(myBytes, totalBufferSize, 32000)
-                    Else : buffer = _TheTCPStream.Read(myBytes, totalBufferSize, _ContentLength + _HeaderText.Length - totalBufferSize)
+                        bytesRead = _TheTCPStream.Read(myBytes, totalBufferSize, 32000)
+                    Else : bytesRead = _TheTCPStream.Read(myBytes, totalBufferSize, _ContentLength + _HeaderText.Length - totalBufferSize)
                     End If
 
-                    If buffer > 0 Then totalBufferSize += buffer   'Add To Grand Total Of Bytes Read
+                    If bytesRead > 0 Then totalBufferSize += bytesRead   'Add To Grand Total Of Bytes Read
                     HTTPTransferTime = Now.Ticks
 
                 Catch tcpErr As Exception
@@ -1176,16 +1176,16 @@ Public Class HTTPTransfer
 
     'Sub WebServerProcessPostForm Handles HTML POST Forms
     Public Sub WebServerProcessPostForm()
-        Dim SData As String = _URL
-        URL = SData.Split("?"c)(0)  'The Page The Form Was Posted To
-        Dim SPos As Object = SData.IndexOf("kick=")
-        If SPos <> -1 Then
-            sendCommandToQueue("kickid " & CInt(Val(SData.Substring(CInt(SPos + 5)))))   'Only The Slot Number Goes Into The Command
+        Dim postedURL As String = _URL
+        URL = postedURL.Split("?"c)(0)  'The Page The Form Was Posted To
+        Dim valueOffset As Object = postedURL.IndexOf("kick=")
+        If valueOffset <> -1 Then
+            sendCommandToQueue("kickid " & CInt(Val(postedURL.Substring(CInt(valueOffset + 5)))))   'Only The Slot Number Goes Into The Command
             Exit Sub
         End If
-        SPos = SData.IndexOf("permaban=")
-        If SPos <> -1 Then
-            Dim BanTarget As ConnectedUser = theServerConnection.getUserBySlotID(CInt(Val(SData.Substring(CInt(SPos + 9)))))
+        valueOffset = postedURL.IndexOf("permaban=")
+        If valueOffset <> -1 Then
+            Dim BanTarget As ConnectedUser = theServerConnection.getUserBySlotID(CInt(Val(postedURL.Substring(CInt(valueOffset + 9)))))
             If BanTarget Is Nothing Then Exit Sub   'The Player Has Left The Server
             Dim BanNow As CustomBan = New CustomBan(BanTarget)
             BanNow.IsMatchAll = False
