@@ -165,7 +165,6 @@ Public Class HTTPTransfer
                     End If
                 End If
 
-                Dim modSinceDateTime = GetHeaderItem("If-Modified-Since")
                 If _ContentEncoding <> "" Then _ContentEncoding = GetHeaderItem("Accept")
 
             End If  'End If Is Response
@@ -194,13 +193,13 @@ Public Class HTTPTransfer
         End Set
     End Property
 
-    Public Property URL()
+    Public Property URL() As String
         Get
             Return _URL
         End Get
-        Set(ByVal Value)
+        Set(ByVal Value As String)
 
-            _URL = CType(Value, String)
+            _URL = Value
 
             If _URL = "" Then Exit Property
 
@@ -265,12 +264,12 @@ Public Class HTTPTransfer
         End Set
     End Property
 
-    Public Property ContentType()
+    Public Property ContentType() As String
         Get
             Return _ContentType
         End Get
-        Set(ByVal Value)
-            _ContentType = CType(Value, String)
+        Set(ByVal Value As String)
+            _ContentType = Value
         End Set
     End Property
 
@@ -435,9 +434,7 @@ Public Class HTTPTransfer
 
     Public ReadOnly Property TimeSinceCreation() As String
         Get
-            Dim myDateTime As DateTime = Now  'Create A New DateTime Object To Work With
-            Dim timeSpan As DateTime = New DateTime(myDateTime.Ticks - _CreateDate)
-            Return timeSpan.ToString
+            Return New DateTime(Now.Ticks - _CreateDate).ToString
         End Get
     End Property
 
@@ -503,11 +500,10 @@ Public Class HTTPTransfer
 
         _TransferException = Nothing    'Clear The Exception Because This Might Be A Repeat Attempt Due To Buggy Connections
 
-        Dim contentFound, bytesRead, bytesTransfered As Int32    'Create Temporary Variables
+        Dim contentFound, bytesRead As Int32    'Create Temporary Variables
         Dim HTTPTransferTime As Int64 = Now.Ticks
 
         contentFound = -1
-        bytesTransfered = 0    'Reset Transfer Count
         bytesRead = 0
         Dim totalBufferSize As Int32 = 0
         Dim myBytes(32000) As Byte  'Create A New 32k Buffer
@@ -545,7 +541,7 @@ Public Class HTTPTransfer
                 If _HeaderText.Length > 2 Then  'Make Sure There Is Text To Scan
                     contentFound = _HeaderText.IndexOf(ControlChars.CrLf & ControlChars.CrLf)   'Find The End Of The Header
                     If contentFound <> -1 Then  'Find The End Of The Header
-                        Me.HeaderText = _HeaderText.Substring(0, contentFound + 4).ToString   'Split Out Only The Header And Process With CrLf + CrLf On End
+                        Me.HeaderText = _HeaderText.Substring(0, contentFound + 4)   'Split Out Only The Header And Process With CrLf + CrLf On End
                         Exit Do
                     End If
                 End If
@@ -611,12 +607,10 @@ Public Class HTTPTransfer
     'Set Before Starting The Transfer, And The Filestream Position Would Need To Be Set If Doing Partial File Sends
     Public Sub SendFileStream(ByRef theFileStream As System.IO.FileStream)
         Dim bytesRead As Int16 = -1
-        Dim buffer As Int32 = 0
         Dim myBuffer(32000) As Byte
         Do While (Not isAppClosing) And (webServerIsEnabled) And (bytesRead <> 0) And _TheTCPClient.Connected
             Try
                 bytesRead = theFileStream.Read(myBuffer, 0, 32000)
-                buffer += bytesRead
                 _TheTCPStream.Write(myBuffer, 0, bytesRead)
             Catch fReadEx As Exception
                 Exit Do
@@ -814,12 +808,10 @@ Public Class HTTPTransfer
         Try
 
             Dim idleTimer As Int64 = Now.Ticks
-            Dim tcpIP As String = ""
             Dim tcpLog As String = ""
             Dim filePath As String = ""
             Dim myHTTP As HTTPTransfer = Nothing
             Dim remoteEndPoint As Net.IPEndPoint = Nothing
-            Dim tempSB As StringBuilder = Nothing
 
             Do  'Primary Loop, Do-Until project is closing
 
@@ -885,7 +877,6 @@ Public Class HTTPTransfer
                     End If
 
                     If System.IO.Directory.Exists(filePath) And myHTTP.IsDirectory And Not isAboveRoot Then    'Detect If File Is A Directory, Create Directory List And Send It
-                        tcpIP = ""  'Clear Unused Variables
                         myHTTP.HTTPErrorCode = 200
                         myHTTP.LocalPath = filePath
                         myHTTP.WebServerGenerateDirectoryContent()
@@ -959,7 +950,6 @@ Public Class HTTPTransfer
                     Catch
                     End Try
 
-                    tcpIP = ""
                     tcpLog = ""
 
                 End If
@@ -1178,14 +1168,14 @@ Public Class HTTPTransfer
     Public Sub WebServerProcessPostForm()
         Dim postedURL As String = _URL
         URL = postedURL.Split("?"c)(0)  'The Page The Form Was Posted To
-        Dim valueOffset As Object = postedURL.IndexOf("kick=")
+        Dim valueOffset As Int32 = postedURL.IndexOf("kick=")
         If valueOffset <> -1 Then
-            sendCommandToQueue("kickid " & CInt(Val(postedURL.Substring(CInt(valueOffset + 5)))))   'Only The Slot Number Goes Into The Command
+            sendCommandToQueue("kickid " & CInt(Val(postedURL.Substring(valueOffset + 5))))   'Only The Slot Number Goes Into The Command
             Exit Sub
         End If
         valueOffset = postedURL.IndexOf("permaban=")
         If valueOffset <> -1 Then
-            Dim BanTarget As ConnectedUser = theServerConnection.getUserBySlotID(CInt(Val(postedURL.Substring(CInt(valueOffset + 9)))))
+            Dim BanTarget As ConnectedUser = theServerConnection.getUserBySlotID(CInt(Val(postedURL.Substring(valueOffset + 9))))
             If BanTarget Is Nothing Then Exit Sub   'The Player Has Left The Server
             Dim BanNow As CustomBan = New CustomBan(BanTarget)
             BanNow.IsMatchAll = False
@@ -1208,7 +1198,7 @@ Public Class HTTPTransfer
             theGZipStream.Close()   'Flush The Compressed Data Into The Output Stream
             outputStream.Position = 0
             _ContentBinary = New Byte(CInt(outputStream.Length)) {}
-            Dim myStreamLen = outputStream.Read(_ContentBinary, 0, outputStream.Length)
+            outputStream.Read(_ContentBinary, 0, outputStream.Length)
             _ContentEncoding = "gzip"
             _ContentText = ""
             _ContentLength = outputStream.Length
