@@ -41,9 +41,9 @@ Public Class AutoSay
 
             If _LastSayTime < ServerConnection.serverRoundStartTime Then
                 'NEW ROUND OR NEW CONNECTION: WAIT, THEN START AT THE FIRST ITEM
-                If (Now.Ticks - ServerConnection.serverRoundStartTime) / 10000000 < _AutoSayDelay Then Exit Sub
+                If (Now.Ticks - ServerConnection.serverRoundStartTime) / TimeSpan.TicksPerSecond < _AutoSayDelay Then Exit Sub
                 _NextItemIndex = 0
-            ElseIf (Now.Ticks - _LastSayTime) / 10000000 < _LastSayInterval Then
+            ElseIf (Now.Ticks - _LastSayTime) / TimeSpan.TicksPerSecond < _LastSayInterval Then
                 Exit Sub
             End If
 

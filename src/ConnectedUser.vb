@@ -436,7 +436,7 @@ Public Class ConnectedUser
                         ' over-limit average only warns. A kick comes once more than 15
                         ' seconds have passed since that warning. For example, 160,000,000
                         ' ticks is 16 s, which kicks.
-                        If WarnBeforeLagKick = False Or (WarnBeforeLagKick = True And CDbl(Now.Ticks - _PingWarningTime) / 10000000 > 15 And _PingWarningTime > 0) Then   'Warning is not on so kick
+                        If WarnBeforeLagKick = False Or (WarnBeforeLagKick = True And CDbl(Now.Ticks - _PingWarningTime) / TimeSpan.TicksPerSecond > 15 And _PingWarningTime > 0) Then   'Warning is not on so kick
                             kickThisUser("High ping (" & theAveragePing & ")")
                         ElseIf WarnBeforeLagKick = True And _PingWarningTime = 0 Then  'Warning is on so warn
                             sendServerCommandNow(serverTcpClient, SayCommandKickBan + " (WARNING) USER: '" + _Name + "' - HIGH PING (" + theAveragePing.ToString + ") - CHECK YOUR INTERNET CONNECTION.")
@@ -472,7 +472,7 @@ Public Class ConnectedUser
             If _isUserFullyConnected = False And SlowConnectTime <> 0 Then
                 ' SlowConnectTime is in seconds, and 0 turns the check off. The check stops
                 ' once state 3 has been reached, because that flag is never cleared here.
-                If Value < 3 And (Now.Ticks - _ConnectTime) / 10000000 > SlowConnectTime Then
+                If Value < 3 And (Now.Ticks - _ConnectTime) / TimeSpan.TicksPerSecond > SlowConnectTime Then
                     ' IsKickNow is set even when kickThisUser declines to mark the kick.
                     kickThisUserNow("Connection took too long")
                 End If

@@ -170,9 +170,9 @@ Public Class Core
                     theConnectInterval = 0
                     If connectionAttemptCount >= 14 Then
                         'The interval reocurring connection attempt should eventually be minutes, not just seconds
-                        theConnectInterval = connectionLastAttemptTime + (169 * 10000000L)
+                        theConnectInterval = connectionLastAttemptTime + (169 * TimeSpan.TicksPerSecond)
                     Else
-                        theConnectInterval = connectionLastAttemptTime + (Convert.ToInt64(connectionAttemptCount * connectionAttemptCount) * 10000000)
+                        theConnectInterval = connectionLastAttemptTime + (Convert.ToInt64(connectionAttemptCount * connectionAttemptCount) * TimeSpan.TicksPerSecond)
                     End If
 
                     If Not ((connectionAttemptCount > 0) And (theConnectInterval > Now.Ticks)) Then doServerConnect()
@@ -207,7 +207,7 @@ Public Class Core
                     If ServerConnection.isActiveServerMonitor = True Then
                         'Only refresh the status now, before the user list reset,
                         'if were if performing a mapchange on this interval, and new data is available
-                        If ((Now.Ticks - ServerConnection.theServerStatusLastUpdate) / 10000000) > theStatusRefreshInterval Then
+                        If ((Now.Ticks - ServerConnection.theServerStatusLastUpdate) / TimeSpan.TicksPerSecond) > theStatusRefreshInterval Then
 
                             'If MapChange() succsessful, and theNextMapQueued is done,
                             'then no refresh until data found on server
@@ -521,9 +521,9 @@ Public Class Core
         'CHECK THAT A USER IS NOT HOGGING A SLOT
         If SlotHoggingKickTimeMins > 0 Then
             Dim theTimeNow As DateTime = Now
-            If (theTimeNow.Ticks - theUser.ConnectTime) / (60 * 10000000) >= SlotHoggingKickTimeMins Then
+            If (theTimeNow.Ticks - theUser.ConnectTime) / (60 * TimeSpan.TicksPerSecond) >= SlotHoggingKickTimeMins Then
 
-                theUser.kickThisUser("Hogging the slot for " & ((Now.Ticks - theUser.ConnectTime) / (60 * 10000000)).ToString)
+                theUser.kickThisUser("Hogging the slot for " & ((Now.Ticks - theUser.ConnectTime) / (60 * TimeSpan.TicksPerSecond)).ToString)
             End If
         End If
     End Sub
@@ -592,7 +592,7 @@ Public Class Core
                 End If
 
                 'IF WEVE WARNED THE USER AND PAST THE THROTTLE, THEN DO A KICK.
-                If (((Now.Ticks - theUser.KickBanWarningTime) / 10000000) > UserWarningTime And isWarningActive = True) Or
+                If (((Now.Ticks - theUser.KickBanWarningTime) / TimeSpan.TicksPerSecond) > UserWarningTime And isWarningActive = True) Or
                     isWarningActive = False Or
                     theUser.IsKickNow = True Then
 
@@ -703,7 +703,7 @@ FindNoobRepeat:
             'WAIT UNTIL THE INTERVAL PASSES
             'IF NOT, LOOP BACK INTO MONITOR
             Dim theDownloadThread As System.Threading.Thread
-            If Now.Ticks > (AutomaticBanDownloadLastUpdate + (Convert.ToInt64(AutomaticBanDownloadInterval) * 60 * 10000000)) Then
+            If Now.Ticks > (AutomaticBanDownloadLastUpdate + (Convert.ToInt64(AutomaticBanDownloadInterval) * 60 * TimeSpan.TicksPerSecond)) Then
 
                 'UPDATE TIMER SO WE DONT START MORE THREADS UNTIL THIS SINGLE INSTANCE IS DONE
                 AutomaticBanDownloadLastUpdate = Now.Ticks
@@ -749,7 +749,7 @@ FindNoobRepeat:
                 If ServerConnection.theServerQueueCommand = "" Or ServerConnection.isConnected = False Or ServerConnection.attemptDisconnect = True Then
                     Exit Do
 
-                ElseIf (((Now.Ticks - timeSendCommand) / 10000000) > (tcpConnectionTimeout + 35)) Then
+                ElseIf (((Now.Ticks - timeSendCommand) / TimeSpan.TicksPerSecond) > (tcpConnectionTimeout + 35)) Then
                     'VERY UNLIKELY THAT WE ARE HERE
                     'THE DISPATCHER DOESNT TRUST ANY SERVER RESPONSE - ONLY ITS OWN
                     ServerConnection.theServerQueueReturn = "Rconnect:Command Queue Timeout"
@@ -1426,7 +1426,7 @@ FindNoobRepeat:
             If ServerConnection.theServerQueueCommand <> "" And ServerConnection.theServerQueueReturn = "" Then
 
                 If ServerConnection.theServerQueueCommand = "status" And
-                 ((Now.Ticks - ServerConnection.theServerStatusLastUpdate) / 10000000) > theStatusRefreshInterval Then
+                 ((Now.Ticks - ServerConnection.theServerStatusLastUpdate) / TimeSpan.TicksPerSecond) > theStatusRefreshInterval Then
                     'NORMAL STATUS REFRESH. DONE THROUGH THE GET STATUS FUNCTION
                     getServerStatusCommandData(False)
                     ServerConnection.theServerQueueReturn = ServerConnection.theServerStatusText
@@ -1594,7 +1594,7 @@ FindNoobRepeat:
             Dim theScanLoopStart As Long = Now.Ticks
 
             Do While theClient.Client.Connected = True And
-                      ((Now.Ticks - theScanLoopStart) / 10000000) < tcpConnectionTimeout
+                      ((Now.Ticks - theScanLoopStart) / TimeSpan.TicksPerSecond) < tcpConnectionTimeout
 
                 System.Threading.Thread.Sleep(1)
             Loop
@@ -1619,7 +1619,7 @@ FindNoobRepeat:
         Try
             Do
                 'STOP WHEN NO DATA HAS ARRIVED FOR THE TIMEOUT, OR THE CONNECTION DROPPED
-                If ((Now.Ticks - theReceiveTimeout) / 10000000) > tcpConnectionTimeout Or theTcpClient.Connected = False Then _
+                If ((Now.Ticks - theReceiveTimeout) / TimeSpan.TicksPerSecond) > tcpConnectionTimeout Or theTcpClient.Connected = False Then _
                     Exit Do
 
                 If theTCPStream.DataAvailable = True Then
@@ -1725,7 +1725,7 @@ FindNoobRepeat:
         updateConnectionStatusLog("ADMIN CONNECTING" & theRemoteAddress)
 
         Do
-            If ((Now.Ticks - theLastActivityTime) / 10000000) > (tcpConnectionTimeout * 3) Then
+            If ((Now.Ticks - theLastActivityTime) / TimeSpan.TicksPerSecond) > (tcpConnectionTimeout * 3) Then
                 'SEND AN EMPTY TCP WRITE EVERY FEW SECONDS TO SEE IF THE REMOTE TCP IS STILL ALIVE
                 'ORTHERWISE DROP.
                 Try
@@ -1742,7 +1742,7 @@ FindNoobRepeat:
 
             If isAppClosing = True Or ServerConnection.isRconnectMasterServerEnabled = False Then
                 Exit Do
-            ElseIf theAdmin.IsConnected = False And ((Now.Ticks - connectTimeout) / 10000000) > listenerConnectTimeout Then
+            ElseIf theAdmin.IsConnected = False And ((Now.Ticks - connectTimeout) / TimeSpan.TicksPerSecond) > listenerConnectTimeout Then
                 updateConnectionStatusLog("ADMIN CONNECT: TIMEOUT. " & theAdmin.UserName & theRemoteAddress)
                 theAdmin.Disconnect()
                 Exit Do
@@ -3378,7 +3378,7 @@ FindNoobRepeat:
                     If serverLogFileStream.CanRead = False Then Exit Function
 
                     'STOP IF WE HAVE BEEN PROCESSING FOR TOO LONG
-                    If ((Now.Ticks - theChatTime) / 10000000) > ServerLogReadTimeout Then Exit Function
+                    If ((Now.Ticks - theChatTime) / TimeSpan.TicksPerSecond) > ServerLogReadTimeout Then Exit Function
 
                     'FIND NEXT INSTANCE OF A CHAT OR SERVER STRING
                     '"CHAT JOE TO ALL: sdrfwerwr"

@@ -226,7 +226,7 @@ Public Class CustomBan
     Public ReadOnly Property TimeLeft() As Integer
         Get
             If _Time > 10000000 Then
-                Return (_Time - Now.Ticks()) / 10000000 / 60
+                Return (_Time - Now.Ticks()) / TimeSpan.TicksPerSecond / 60
             Else
                 Return 0
             End If

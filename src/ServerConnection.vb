@@ -169,7 +169,7 @@ Public Class ServerConnection
         Dim theCount As Integer = 0
         ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. The body runs once 5 seconds
         ' have passed since serverLagLastTime.
-        If (Now.Ticks - serverLagLastTime) / 10000000 >= 5 Then
+        If (Now.Ticks - serverLagLastTime) / TimeSpan.TicksPerSecond >= 5 Then
             'calculate the lag every 5 seconds
             serverLagLastTime = Now.Ticks
             For Each theUser As ConnectedUser In listConnectedUsers

@@ -44,7 +44,7 @@ Public Class Vote
         Me._VotePercentNeeded = VotePercentDefault
         Me._VoteTimeout = VoteTimeoutDefault
         ' The default 60 s gives 60 * 10,000,000 = 600,000,000 ticks after the start.
-        Me._VoteTimeEnd = Me._VoteTimeStart + Me._VoteTimeout * 10000000L
+        Me._VoteTimeEnd = Me._VoteTimeStart + Me._VoteTimeout * TimeSpan.TicksPerSecond
         'minimum count of votes required for a win
         Me._VotesNeededMinimum = VotesNeededMinimumDefault
 
@@ -82,12 +82,12 @@ Public Class Vote
         Set(ByVal value As Long)
             Me._VoteTimeStart = value
             ' The end always follows the start, using whatever timeout is current.
-            Me._VoteTimeEnd = value + Me._VoteTimeout * 10000000L
+            Me._VoteTimeEnd = value + Me._VoteTimeout * TimeSpan.TicksPerSecond
         End Set
     End Property
     '$ VoteTimeEnd - (long) 
     'the time as ticks where the vote, if not completed, will timeout
-    'Also set as whenever VoteTimeStart is set: value + (timeout * 10000000);
+    'Also set as whenever VoteTimeStart is set: value + (timeout * TimeSpan.TicksPerSecond);
     Public Property VoteTimeEnd() As Long
         'represents when the voting will timeout
         Get
