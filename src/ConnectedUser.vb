@@ -589,8 +589,8 @@ Public Class ConnectedUser
         Get
             Dim sum As Integer = 0
             ' Every item must be a Short. The CurrentPing setter adds only Short values.
-            For Each INT As Short In _userPingHistory
-                sum += Convert.ToInt16(INT)
+            For Each thePing As Short In _userPingHistory
+                sum += Convert.ToInt16(thePing)
             Next
 
             ' The "/" operator divides as Double and CShort rounds half to even. For example,

@@ -534,7 +534,7 @@ Public Class Core
         Dim theBanText As String = ""
         Dim theKickText As String = ""
         Dim theKickBanUserName As String = ""
-        Dim theKickBanUserAddress As String = ""
+        Dim theKickBanReasonText As String = ""
         Dim theKickResponseText As String = ""
         Dim isWarningActive As Boolean
 
@@ -554,7 +554,7 @@ Public Class Core
 
                 If isDoNotSendKick = True Then theBanTextName = "(WARNING) " & theBanTextName
 
-                theKickBanUserAddress = theUser.kickBanReason
+                theKickBanReasonText = theUser.kickBanReason
 
                 If theUser.Name = "" Then
                     theKickBanUserName = "Connecting user"
@@ -565,9 +565,9 @@ Public Class Core
                 theBanText = theBanTextName & "'" & theKickBanUserName & "' (" &
                              theUser.Address & " Profile: " & theUser.ProfileID.ToString & " #" &
                              theUser.SlotID.ToString & ")" &
-                             " Reason: " & theKickBanUserAddress
+                             " Reason: " & theKickBanReasonText
 
-                theKickText = theBanTextName & "'" & theKickBanUserName & "' Reason: " & theKickBanUserAddress
+                theKickText = theBanTextName & "'" & theKickBanUserName & "' Reason: " & theKickBanReasonText
 
                 If AnnounceIDOnBan = True And theUser.isBanMe = True Then
                     theKickText = theBanText
@@ -860,15 +860,15 @@ FindNoobRepeat:
             Dim theIPAddress As String = ""
             Dim theConnectedUser As ConnectedUser = Nothing
             Dim isNewUser As Boolean = False
-            Dim isPlayersInfo As String = ""
+            Dim thePlayersInfo As String = ""
             Dim theStatusText As String = ""
-            Dim isNewServerKeepLong As Int64 = 0
+            Dim theStatusKeepLong As Int64 = 0
             Dim ServerLevel As String = ""
-            Dim isOldServerKeepStr As String = ""
+            Dim theOldTimeRemaining As String = ""
             Dim isNewServerKeepStr As String = ""
             Dim isMapChange As Boolean = False
             Dim theStatusOffset As Integer = 0
-            Dim isMapTimeChien As Boolean = False
+            Dim isRoundOver As Boolean = False
             Dim strDelimStart As String = ""
 
             Dim theStatusNameLoop As String
@@ -904,9 +904,9 @@ FindNoobRepeat:
                     updateConnectionStatusLog("MAP LOADED: " & ServerLevel)
                 End If
 
-                isNewServerKeepLong = ServerConnection.statusServerLevel.LastIndexOf("/")
-                If isNewServerKeepLong > -1 And isNewServerKeepLong < ServerConnection.statusServerLevel.Length Then
-                    ServerConnection.statusServerLevelShortName = ServerConnection.statusServerLevel.Substring(isNewServerKeepLong + 1)
+                theStatusKeepLong = ServerConnection.statusServerLevel.LastIndexOf("/")
+                If theStatusKeepLong > -1 And theStatusKeepLong < ServerConnection.statusServerLevel.Length Then
+                    ServerConnection.statusServerLevelShortName = ServerConnection.statusServerLevel.Substring(theStatusKeepLong + 1)
                 Else
                     ServerConnection.statusServerLevelShortName = ""
                 End If
@@ -915,35 +915,35 @@ FindNoobRepeat:
                 ServerConnection.statusServerGamerules = getValueEndOfLine(theStatusText, "gamerules: ")
 
                 ''''''''''
-                isPlayersInfo = getValueEndOfLine(theStatusText, "players: ")
-                isNewServerKeepLong = isPlayersInfo.IndexOf("/")
+                thePlayersInfo = getValueEndOfLine(theStatusText, "players: ")
+                theStatusKeepLong = thePlayersInfo.IndexOf("/")
 
-                If isNewServerKeepLong > 0 Then
-                    ServerConnection.statusServerCurrentPlayers = Convert.ToInt16(isPlayersInfo.Substring(0, isNewServerKeepLong))
-                    ServerConnection.statusServerMaxPlayers = Convert.ToInt16(isPlayersInfo.Substring(isNewServerKeepLong + 1))
+                If theStatusKeepLong > 0 Then
+                    ServerConnection.statusServerCurrentPlayers = Convert.ToInt16(thePlayersInfo.Substring(0, theStatusKeepLong))
+                    ServerConnection.statusServerMaxPlayers = Convert.ToInt16(thePlayersInfo.Substring(theStatusKeepLong + 1))
                 Else
                     ServerConnection.statusServerCurrentPlayers = 0
                     ServerConnection.statusServerMaxPlayers = 0
                 End If
 
                 ''''''''''
-                isOldServerKeepStr = ServerConnection.statusServerTimeRemaining
+                theOldTimeRemaining = ServerConnection.statusServerTimeRemaining
 
                 'GET THE TIME REMAINING FROM MAP
                 ServerConnection.statusServerTimeRemaining = getValueEndOfLine(theStatusText, "time remaining: ")
-                isMapTimeChien = False
-                If ServerConnection.statusServerTimeRemaining = "" Or isOldServerKeepStr = "" Then
+                isRoundOver = False
+                If ServerConnection.statusServerTimeRemaining = "" Or theOldTimeRemaining = "" Then
                     isMapChange = False
-                ElseIf Convert.ToInt32(ServerConnection.statusServerTimeRemaining.Replace(":", "")) > Convert.ToInt32(isOldServerKeepStr.Replace(":", "")) Then
+                ElseIf Convert.ToInt32(ServerConnection.statusServerTimeRemaining.Replace(":", "")) > Convert.ToInt32(theOldTimeRemaining.Replace(":", "")) Then
                     isMapChange = True
-                    isMapTimeChien = True
+                    isRoundOver = True
                 ElseIf ServerConnection.statusServerTimeRemaining = "0:00" Then
-                    isMapTimeChien = True
+                    isRoundOver = True
                 Else
                     isMapChange = False
                 End If
 
-                If isMapTimeChien = True And ServerConnection.theNextMapQueued <> "" Then
+                If isRoundOver = True And ServerConnection.theNextMapQueued <> "" Then
                     MapChange(ServerConnection.theNextMapQueued, False)
                     ServerConnection.theNextMapQueued = ""
                     isMapChange = False
@@ -963,9 +963,9 @@ FindNoobRepeat:
                         SyncLock (lockDailyUsers)
                             theServerConnection.resetUserStatus()
 
-                            isNewServerKeepLong = theStatusText.IndexOf("Connection Status:")
-                            If isNewServerKeepLong > -1 Then
-                                theStatusText = theStatusText.Substring(isNewServerKeepLong + 19)
+                            theStatusKeepLong = theStatusText.IndexOf("Connection Status:")
+                            If theStatusKeepLong > -1 Then
+                                theStatusText = theStatusText.Substring(theStatusKeepLong + 19)
                                 theStatusOffset = 0
 
                                 'READ USER INFORMATION FROM THE STATUS COMMAND
@@ -1058,11 +1058,11 @@ FindNoobRepeat:
             Dim theStatusText As String = ""
             Dim posEndSpamCommands As Integer = 0
             Dim ServerLevel As String = ""
-            Dim isOldServerKeepStr As String = ""
+            Dim theOldTimeRemaining As String = ""
             Dim isNewServerKeepStr As String = ""
             Dim isMapChange As Boolean = False
             Dim theStatusOffset As Integer = 0
-            Dim isMapTimeChien As Boolean = False
+            Dim isRoundOver As Boolean = False
             Dim strDelimStart As String = ""
             Dim theStatusHeaderState As Short = 100
 
@@ -1906,17 +1906,17 @@ FindNoobRepeat:
             If File.Exists(theFilePath) = True Then
 
                 Dim theByteCount As Object
-                Dim fs2 As Object
+                Dim theFileBytes As Object
                 Dim theFileLen As Long = FileLen(theFilePath)
-                fs2 = New Byte(CInt(theFileLen)) {}
+                theFileBytes = New Byte(CInt(theFileLen)) {}
                 Dim theStringFile As String
 
-                Dim FileStream As New System.IO.FileStream(theFilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
-                theByteCount = FileStream.Read(fs2, 0, FileStream.Length)
-                FileStream.Close()
-                FileStream.Dispose()
+                Dim theFileStream As New System.IO.FileStream(theFilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+                theByteCount = theFileStream.Read(theFileBytes, 0, theFileStream.Length)
+                theFileStream.Close()
+                theFileStream.Dispose()
 
-                theStringFile = Encoding.ASCII.GetString(fs2, 0, theByteCount)
+                theStringFile = Encoding.ASCII.GetString(theFileBytes, 0, theByteCount)
 
                 Return theStringFile
             End If
@@ -2377,52 +2377,52 @@ FindNoobRepeat:
     End Sub
 
     Public Shared Sub loadNewMapsFromXml()
-        Dim theBansFilePath As String = rconnectRunningDirectory & "RconnectNewMaps.xml"
-        Dim theBansStr As String = loadASCIIDiskFileIntoString(theBansFilePath)
-        If theBansStr = "" Then
+        Dim theMapsFilePath As String = rconnectRunningDirectory & "RconnectNewMaps.xml"
+        Dim theMapsStr As String = loadASCIIDiskFileIntoString(theMapsFilePath)
+        If theMapsStr = "" Then
             updateConnectionStatusLog("Empty new maps file found, creating new file...")
             saveNewMapsToXML()
             Exit Sub
         End If
 
         Dim theNewBan As CustomBan = Nothing
-        Dim theBansElement As String = ""
-        Dim theBanOffset As Long = 0
-        Dim theBanElementLoop As Long = 0
+        Dim theMapPath As String = ""
+        Dim theMapOffset As Long = 0
+        Dim theMapElementLoop As Long = 0
         Dim theBanLoop As Integer = 0
-        Dim theBanElementNumbered As Boolean
+        Dim theMapElementNumbered As Boolean
         Dim theLoadBegin As Long
 
         'IF THERE ARE NO PLAIN MAP ENTRIES, THEN THE FILE USES NUMBERED MAP ENTRIES
-        theBanElementNumbered = theBansStr.IndexOf("<MapPath>") = -1
+        theMapElementNumbered = theMapsStr.IndexOf("<MapPath>") = -1
         theLoadBegin = Now.Ticks
 
         Do
-            If theBanElementNumbered = True Then
-                theBansElement = getNextStatusOffset(theBansStr, theBanOffset, "<MapPath" & theBanElementLoop.ToString & ">", "</MapPath" & theBanElementLoop.ToString & ">")
-                theBanElementLoop += 1
+            If theMapElementNumbered = True Then
+                theMapPath = getNextStatusOffset(theMapsStr, theMapOffset, "<MapPath" & theMapElementLoop.ToString & ">", "</MapPath" & theMapElementLoop.ToString & ">")
+                theMapElementLoop += 1
             Else
-                theBansElement = getNextStatusOffset(theBansStr, theBanOffset, "<MapPath>", "</MapPath>")
+                theMapPath = getNextStatusOffset(theMapsStr, theMapOffset, "<MapPath>", "</MapPath>")
             End If
 
-            If theBansElement = "" Then Exit Do
-            mainWindow.comboBoxCrysisServerCurrMap.Items.Add(theBansElement)
+            If theMapPath = "" Then Exit Do
+            mainWindow.comboBoxCrysisServerCurrMap.Items.Add(theMapPath)
         Loop
 
     End Sub
 
     Public Shared Sub saveNewMapsToXML()
 
-        Dim theBansFilePath As String = rconnectRunningDirectory & "RconnectNewMaps.xml"
-        If File.Exists(theBansFilePath) = True Then
+        Dim theMapsFilePath As String = rconnectRunningDirectory & "RconnectNewMaps.xml"
+        If File.Exists(theMapsFilePath) = True Then
             Try
-                File.Delete(theBansFilePath)
+                File.Delete(theMapsFilePath)
             Catch ex As Exception
 
             End Try
         End If
 
-        Dim xmlBansWriter As System.Xml.XmlWriter
+        Dim xmlMapsWriter As System.Xml.XmlWriter
         Dim xmlSettings As System.Xml.XmlWriterSettings
 
         'SAVE DATA TO XML
@@ -2432,15 +2432,15 @@ FindNoobRepeat:
             xmlSettings.OmitXmlDeclaration = False
             xmlSettings.NewLineOnAttributes = True
 
-            xmlBansWriter = System.Xml.XmlWriter.Create(theBansFilePath, xmlSettings)
-            xmlBansWriter.WriteStartElement("rconnectMaps")
+            xmlMapsWriter = System.Xml.XmlWriter.Create(theMapsFilePath, xmlSettings)
+            xmlMapsWriter.WriteStartElement("rconnectMaps")
 
             'WRITE OUT THE DEFAULT MAP
-            xmlBansWriter.WriteElementString("MapPath", "Multiplayer/TIA/aimmapv2")
+            xmlMapsWriter.WriteElementString("MapPath", "Multiplayer/TIA/aimmapv2")
 
-            xmlBansWriter.WriteEndElement()
-            xmlBansWriter.Flush()
-            xmlBansWriter.Close()
+            xmlMapsWriter.WriteEndElement()
+            xmlMapsWriter.Flush()
+            xmlMapsWriter.Close()
         Catch ex As Exception
             updateConnectionStatusLog("SAVE MAPS: Unable to save; " & ex.Message)
         End Try
@@ -2773,10 +2773,10 @@ FindNoobRepeat:
     Public Shared Sub convertSpaceDelimStringToArrayList(ByRef theArrayList As ArrayList, ByVal theString As String)
         theArrayList.Clear()
         If theString.Length > 0 Then
-            Dim strDelimStart As Array = theString.Split(" ")
+            Dim theSplitItems As Array = theString.Split(" ")
             Dim theDelimLoop As Int16
-            For theDelimLoop = 0 To CType(strDelimStart.Length - 1, Short)
-                theArrayList.Add(strDelimStart(theDelimLoop))
+            For theDelimLoop = 0 To CType(theSplitItems.Length - 1, Short)
+                theArrayList.Add(theSplitItems(theDelimLoop))
             Next
         End If
     End Sub
@@ -3332,7 +3332,7 @@ FindNoobRepeat:
         Dim theChatTime As Long
         Dim theChatConnectedUser As ConnectedUser
         Dim theChatUserName As String
-        Dim theToADMIN As Int32
+        Dim theToIndex As Int32
         Dim theCommand As CommandLineCommand
 
         Try
@@ -3410,12 +3410,12 @@ FindNoobRepeat:
                                 'MULTI ADMIN COMMAND SYSTEM: CHECK THAT THE SENDER IS AN ENABLED ADMIN
                                 'AND THE TEXT IS A VALID COMMAND
                                 If ChatAdminCommandsActive = True Then
-                                    theToADMIN = theBatchString.LastIndexOf(" to ", theEndIndex, theEndIndex - theStartIndex1)
+                                    theToIndex = theBatchString.LastIndexOf(" to ", theEndIndex, theEndIndex - theStartIndex1)
 
                                     'IF A TO, TEHN WE HAVE TO DO A COMMAND
-                                    If theToADMIN <> -1 Then
+                                    If theToIndex <> -1 Then
                                         'GRAB THE USERNAME
-                                        theChatUserName = theBatchString.Substring(theStartIndex1 + 5, theToADMIN - theStartIndex1 - 5)
+                                        theChatUserName = theBatchString.Substring(theStartIndex1 + 5, theToIndex - theStartIndex1 - 5)
                                     Else
                                         'BROADCAST CHAT. NO TO. NO COMMAND CAN APPLY
                                         theChatUserName = ""
