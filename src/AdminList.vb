@@ -39,7 +39,6 @@ Public Class AdminList
         Dim adm As Admin
         ' Nothing also equals "" here.
         If theUserName = "" Then Return Nothing
-        Dim p As Integer = _AdminArrayList.IndexOf(theUserName)
         For Each adm In _AdminArrayList
             If adm.UserName = theUserName Then
                 Return adm

@@ -16,7 +16,7 @@ Public Class ConnectedUser
     ''' <summary>
     ''' "-1" marks a standard user. The ProfileID setter compares against this value.
     ''' </summary>
-    Private _ProfileID As String = CType(-1, String)                        'Set to CType(-1,String) for standard users otherwise admin profile
+    Private _ProfileID As String = "-1"                        'Set to "-1" for standard users otherwise admin profile
     ''' <summary>
     ''' Stored in ticks (100 ns units). Slow-connect and TimeSmart both measure from this
     ''' moment.
@@ -302,7 +302,7 @@ Public Class ConnectedUser
 
                     'Auto Kick for Illegal name checks
                     If autoKickIllegalPlayerNames = True Then
-                        Dim isNameBad As Object = True
+                        Dim isNameBad As Boolean = True
                         If _Name.IndexOf("%") = -1 Then
                             isNameBad = False
                         End If
@@ -581,7 +581,7 @@ Public Class ConnectedUser
 
     Public ReadOnly Property userPingHistory() As ArrayList
         Get
-            Return CType(_userPingHistory, ArrayList)
+            Return _userPingHistory
         End Get
     End Property
 
@@ -590,7 +590,7 @@ Public Class ConnectedUser
             Dim sum As Integer = 0
             ' Every item must be a Short. The CurrentPing setter adds only Short values.
             For Each thePing As Short In _userPingHistory
-                sum += Convert.ToInt16(thePing)
+                sum += thePing
             Next
 
             ' The "/" operator divides as Double and CShort rounds half to even. For example,
@@ -620,7 +620,7 @@ Public Class ConnectedUser
 
     Public ReadOnly Property kickBanReason()
         Get
-            Dim theKickBanReason As Object = _kickBanReason
+            Dim theKickBanReason As String = _kickBanReason
             'Do trailing string check
             If _kickBanReason.Length > 2 Then
                 If _kickBanReason.Substring(_kickBanReason.Length - 2, 2) = ", " Then
@@ -781,7 +781,7 @@ Public Class ConnectedUser
         If AdminUser IsNot Nothing Then
             If AdminUser.IsEnabled Then
                 ' Only an enabled admin gets linked to this connected player.
-                AdminUser.PlayerAdminUser = CType(Me, ConnectedUser)
+                AdminUser.PlayerAdminUser = Me
             End If
         End If
     End Sub
@@ -809,7 +809,7 @@ Public Class ConnectedUser
         _isDisconnected = True
 
         'Update the daily users to the latest details including the slot position, then get processed and destroyed on the next cycle
-        listDailyUsers.UpdateUser(CType(Me, ConnectedUser))
+        listDailyUsers.UpdateUser(Me)
     End Sub
 
     ''' <summary>

@@ -160,7 +160,6 @@ Public Class Core
 
     Public Shared Sub serverMonitorThread()
         Dim isStatusRefreshNow As Boolean = False
-        Dim theOldMessage As String = ""
         Dim theConnectInterval As Long
 
         Do
@@ -319,24 +318,19 @@ Public Class Core
     End Sub
 
     Public Shared Function doServerConnectCrysis() As Boolean
-        Dim doServerConnectCrysisResult As Boolean
         Dim isVersionCommandTooOld As Boolean = False
         Dim theResponse As String = ""
-
-        doServerConnectCrysisResult = False
 
         'OPEN SERVER CONNECTION, THEN CLOSE THE ONE OF AN EARLIER ATTEMPT
         Dim theEarlierTcpClient As TcpClient = ServerConnection.serverTcpClient
         ServerConnection.serverTcpClient = New TcpClient(ServerConnection.httpServerAddress, ServerConnection.httpServerPort)
         If Not theEarlierTcpClient Is Nothing Then theEarlierTcpClient.Close()
 
-        doServerConnectCrysisResult = True
-
         If ServerConnection.serverTcpClient.Connected = True Then
             theResponse = sendServerCommandNow(ServerConnection.serverTcpClient, "challenge")
             If theResponse <> "" Then
                 'DO AUTHENTICATE
-                Dim theAuthString As Object = "authenticate " & MD5StringToHash(theResponse & ":" & ServerConnection.httpPassword)
+                Dim theAuthString As String = "authenticate " & MD5StringToHash(theResponse & ":" & ServerConnection.httpPassword)
                 If ServerConnection.httpUserName <> "" Then theAuthString += " " & ServerConnection.httpUserName
 
                 theResponse = sendServerCommandNow(ServerConnection.serverTcpClient, theAuthString)
@@ -350,17 +344,17 @@ Public Class Core
                         updateConnectionStatusLog("SERVER CONNECT ERROR: Old Rconnect Proxy version - get admin to upgrade Rconnect Proxy.")
                         isVersionCommandTooOld = True
                     ElseIf theResponse.IndexOf("Rconnect:VersionError") > -1 Then
-                        Dim versionNumberRemote As Object = theResponse.Substring(23)
+                        Dim versionNumberRemote As String = theResponse.Substring(23)
                         If versionNumberRemote = "" Then versionNumberRemote = "0"
                         updateConnectionStatusLog("SERVER CONNECT ERROR: New Rconnect Proxy version - Upgrade this copy of Rconnect to v" + versionNumberRemote)
                         isVersionCommandTooOld = True
                     Else
 
                         'CONTINUE ONTO THE MAIN SERVER LOGIC
-                        ServerConnection.rconnectServerVersion = Convert.ToDecimal("-1")
+                        ServerConnection.rconnectServerVersion = -1
 
                         If theResponse.IndexOf("RCONNECT_VERSION:", 0, 17) = 0 Then
-                            Dim versionNumberRemote As Object = theResponse.Substring(17)
+                            Dim versionNumberRemote As String = theResponse.Substring(17)
                             If versionNumberRemote = "" Then versionNumberRemote = "0"
                             ServerConnection.rconnectServerVersion = Convert.ToDecimal(versionNumberRemote)
                             updateConnectionStatusLog("SERVER CONNECT. HOST: Rconnect Proxy Server (v" & ServerConnection.rconnectServerVersion.ToString() & ")")
@@ -373,7 +367,6 @@ Public Class Core
                         ServerConnection.isConnected = True
                         ServerConnection.serverInitialConnect = False
                         connectionAttemptCount = 0
-                        doServerConnectCrysisResult = False
 
                         'GET STATUS FOR START TIME
                         getServerStatusCommandData(False)
@@ -432,7 +425,7 @@ Public Class Core
     End Function
 
     Public Shared Sub doServerDisconnect()
-        Dim theExpectedTCPDisconnect As Object = True
+        Dim theExpectedTCPDisconnect As Boolean = True
         Dim theDisconnectResult As String
         connectionAttemptCount = 0
 
@@ -497,7 +490,7 @@ Public Class Core
             ServerConnection.isRconnectMasterServerEnabled = True
             activeRconnectListenerThreads = 0
 
-            Dim theListenThread As Object = New System.Threading.Thread(AddressOf StartXMLRPCListenerThread)
+            Dim theListenThread As New System.Threading.Thread(AddressOf StartXMLRPCListenerThread)
             theListenThread.Start()
         Else
             ServerConnection.isRconnectMasterServerEnabled = False
@@ -664,7 +657,7 @@ FindNoobRepeat:
                     ElseIf slotReservationAutoKickAction <> 1 And Not theSlotUser.RegisteredUser Is Nothing Then
                         'A VALID REGISTERED PLAYER IF NOT ADMIN VAR SET
                         adminSlots += 1
-                    ElseIf (theSlotUserName = "" = False) And New Regex(theSlotUserName, RegexOptions.IgnoreCase).IsMatch(theSlotUser.Name) = False Then
+                    ElseIf theSlotUserName <> "" And New Regex(theSlotUserName, RegexOptions.IgnoreCase).IsMatch(theSlotUser.Name) = False Then
                         'USER DOES NOT MATCH NOOB NAME
                     Else
                         'USER IS NOT AN ADMIN, AND MATCHES NOOB NAME. KICK THIS USER
@@ -857,7 +850,6 @@ FindNoobRepeat:
     Public Shared Sub getCrysisStatusCommandData(ByVal useQueue As Boolean)
         Try
 
-            Dim theIPAddress As String = ""
             Dim theConnectedUser As ConnectedUser = Nothing
             Dim isNewUser As Boolean = False
             Dim thePlayersInfo As String = ""
@@ -865,11 +857,9 @@ FindNoobRepeat:
             Dim theStatusKeepLong As Int64 = 0
             Dim ServerLevel As String = ""
             Dim theOldTimeRemaining As String = ""
-            Dim isNewServerKeepStr As String = ""
             Dim isMapChange As Boolean = False
             Dim theStatusOffset As Integer = 0
             Dim isRoundOver As Boolean = False
-            Dim strDelimStart As String = ""
 
             Dim theStatusNameLoop As String
             Dim theStatusID As String
@@ -1051,19 +1041,12 @@ FindNoobRepeat:
 
     Public Shared Sub getCOD4StatusCommandData(ByVal useQueue As Boolean)
         Try
-            Dim theIPAddress As String = ""
             Dim theConnectedUser As ConnectedUser = Nothing
             Dim isNewUser As Boolean = False
-            Dim theCommandResponse As String = ""
             Dim theStatusText As String = ""
             Dim posEndSpamCommands As Integer = 0
             Dim ServerLevel As String = ""
-            Dim theOldTimeRemaining As String = ""
-            Dim isNewServerKeepStr As String = ""
-            Dim isMapChange As Boolean = False
             Dim theStatusOffset As Integer = 0
-            Dim isRoundOver As Boolean = False
-            Dim strDelimStart As String = ""
             Dim theStatusHeaderState As Short = 100
 
             Dim theStatusID As String
@@ -1223,7 +1206,6 @@ FindNoobRepeat:
             Dim theStatusKeepLong As Int64 = 0
             Dim theStatusNewMapName As String = ""
             Dim theStatusOffset As Integer = 0
-            Dim isMapChange As Boolean = False
 
             Dim theStatusIDString As String
             Dim theStatusNameLoop As String
@@ -1610,7 +1592,7 @@ FindNoobRepeat:
         'PERFORMS THE WAITING AND BUFFERING TO RECEIVE ASCII DATA INTO A STRING
         Dim theDataReadBytes As Integer
         Dim theDataString As String
-        Dim theIncomingData As Object = New Byte(32000) {}
+        Dim theIncomingData(32000) As Byte
 
         theDataReadBytes = 0
         Dim theDataLenRead As Integer = 0
@@ -1905,8 +1887,8 @@ FindNoobRepeat:
         Try
             If File.Exists(theFilePath) = True Then
 
-                Dim theByteCount As Object
-                Dim theFileBytes As Object
+                Dim theByteCount As Integer
+                Dim theFileBytes As Byte()
                 Dim theFileLen As Long = FileLen(theFilePath)
                 theFileBytes = New Byte(CInt(theFileLen)) {}
                 Dim theStringFile As String
@@ -1964,7 +1946,6 @@ FindNoobRepeat:
         updateConnectionStatusLog("Loading settings...")
         On Error Resume Next
         'LOAD DATA FROM THE XML CONFIG FILE
-        Dim resultVersion As Object = getXMLElementValue(theSettingsStr, "rconnectMasterVersion")
         ServerConnection.theLogFileLocation = getXMLElementValue(theSettingsStr, "theLogFileLocation")
         ServerConnection.theLockWindowPassword = getXMLElementValue(theSettingsStr, "lockWindowPassword")
         ServerConnection.attemptReconnect = getXMLElementValue(theSettingsStr, "attemptReconnect")
@@ -2067,32 +2048,32 @@ FindNoobRepeat:
         Dim theGUIDataStr As String = ""
         Dim theListLoop As Short
 
-        For theListLoop = 0 To CType(mainWindow.listViewUsers.Columns.Count - 1, Short)
+        For theListLoop = 0 To mainWindow.listViewUsers.Columns.Count - 1
             theGUIDataStr = getXMLElementValue(theSettingsStr, "usersListColWidth" & theListLoop.ToString)
             If theGUIDataStr > 0 Then mainWindow.listViewUsers.Columns(theListLoop).Width = theGUIDataStr
         Next
 
-        For theListLoop = 0 To CType(mainWindow.listViewBans.Columns.Count - 1, Short)
+        For theListLoop = 0 To mainWindow.listViewBans.Columns.Count - 1
             theGUIDataStr = getXMLElementValue(theSettingsStr, "banListColWidth" & theListLoop.ToString)
             If theGUIDataStr > 0 Then mainWindow.listViewBans.Columns(theListLoop).Width = theGUIDataStr
         Next
 
-        For theListLoop = 0 To CType(mainWindow.listViewAdmins.Columns.Count - 1, Short)
+        For theListLoop = 0 To mainWindow.listViewAdmins.Columns.Count - 1
             theGUIDataStr = getXMLElementValue(theSettingsStr, "adminListColWidth" & theListLoop.ToString)
             If theGUIDataStr > 0 Then mainWindow.listViewAdmins.Columns(theListLoop).Width = theGUIDataStr
         Next
 
-        For theListLoop = 0 To CType(mainWindow.listViewAutoSay.Columns.Count - 1, Short)
+        For theListLoop = 0 To mainWindow.listViewAutoSay.Columns.Count - 1
             theGUIDataStr = getXMLElementValue(theSettingsStr, "autoSayListColWidth" & theListLoop.ToString)
             If theGUIDataStr > 0 Then mainWindow.listViewAutoSay.Columns(theListLoop).Width = theGUIDataStr
         Next
 
-        For theListLoop = 0 To CType(mainWindow.listViewDailyUsers.Columns.Count - 1, Short)
+        For theListLoop = 0 To mainWindow.listViewDailyUsers.Columns.Count - 1
             theGUIDataStr = getXMLElementValue(theSettingsStr, "dailyUsersListColWidth" & theListLoop.ToString)
             If theGUIDataStr > 0 Then mainWindow.listViewDailyUsers.Columns(theListLoop).Width = theGUIDataStr
         Next
 
-        For theListLoop = 0 To CType(mainWindow.listViewPlayerNames.Columns.Count - 1, Short)
+        For theListLoop = 0 To mainWindow.listViewPlayerNames.Columns.Count - 1
             theGUIDataStr = getXMLElementValue(theSettingsStr, "playerNamesListColWidth" & theListLoop.ToString)
             If theGUIDataStr > 0 Then mainWindow.listViewPlayerNames.Columns(theListLoop).Width = theGUIDataStr
         Next
@@ -2123,7 +2104,7 @@ FindNoobRepeat:
 
             If theAutoSayItemCount <> "" Then
                 'ADD AUTO SAY TO LIST
-                For theAutoSayItemLoop = 0 To CType(Convert.ToInt16(theAutoSayItemCount) - 1, Short)
+                For theAutoSayItemLoop = 0 To Convert.ToInt16(theAutoSayItemCount) - 1
                     'GET THE NEXT AUTO SAY ITEM
                     theAutoSayText = getXMLElementValue(theAutoSayItems, "autoSayItem" & theAutoSayItemLoop)
 
@@ -2271,23 +2252,23 @@ FindNoobRepeat:
             xmlSettingsWriter.WriteElementString("mainWindowWidth", mainWindow.Width.ToString)
             xmlSettingsWriter.WriteElementString("mainWindowHeight", mainWindow.Height.ToString)
 
-            For theListLoop = 0 To CType(mainWindow.listViewUsers.Columns.Count - 1, Short)
-                xmlSettingsWriter.WriteElementString("usersListColWidth" & theListLoop.ToString, CType(mainWindow.listViewUsers.Columns(theListLoop).Width, String))
+            For theListLoop = 0 To mainWindow.listViewUsers.Columns.Count - 1
+                xmlSettingsWriter.WriteElementString("usersListColWidth" & theListLoop.ToString, mainWindow.listViewUsers.Columns(theListLoop).Width.ToString)
             Next
-            For theListLoop = 0 To CType(mainWindow.listViewBans.Columns.Count - 1, Short)
-                xmlSettingsWriter.WriteElementString("banListColWidth" & theListLoop.ToString, CType(mainWindow.listViewBans.Columns(theListLoop).Width, String))
+            For theListLoop = 0 To mainWindow.listViewBans.Columns.Count - 1
+                xmlSettingsWriter.WriteElementString("banListColWidth" & theListLoop.ToString, mainWindow.listViewBans.Columns(theListLoop).Width.ToString)
             Next
-            For theListLoop = 0 To CType(mainWindow.listViewAdmins.Columns.Count - 1, Short)
-                xmlSettingsWriter.WriteElementString("adminListColWidth" & theListLoop.ToString, CType(mainWindow.listViewAdmins.Columns(theListLoop).Width, String))
+            For theListLoop = 0 To mainWindow.listViewAdmins.Columns.Count - 1
+                xmlSettingsWriter.WriteElementString("adminListColWidth" & theListLoop.ToString, mainWindow.listViewAdmins.Columns(theListLoop).Width.ToString)
             Next
-            For theListLoop = 0 To CType(mainWindow.listViewAutoSay.Columns.Count - 1, Short)
-                xmlSettingsWriter.WriteElementString("autoSayListColWidth" & theListLoop.ToString, CType(mainWindow.listViewAutoSay.Columns(theListLoop).Width, String))
+            For theListLoop = 0 To mainWindow.listViewAutoSay.Columns.Count - 1
+                xmlSettingsWriter.WriteElementString("autoSayListColWidth" & theListLoop.ToString, mainWindow.listViewAutoSay.Columns(theListLoop).Width.ToString)
             Next
-            For theListLoop = 0 To CType(mainWindow.listViewDailyUsers.Columns.Count - 1, Short)
-                xmlSettingsWriter.WriteElementString("dailyUsersListColWidth" & theListLoop.ToString, CType(mainWindow.listViewDailyUsers.Columns(theListLoop).Width, String))
+            For theListLoop = 0 To mainWindow.listViewDailyUsers.Columns.Count - 1
+                xmlSettingsWriter.WriteElementString("dailyUsersListColWidth" & theListLoop.ToString, mainWindow.listViewDailyUsers.Columns(theListLoop).Width.ToString)
             Next
-            For theListLoop = 0 To CType(mainWindow.listViewPlayerNames.Columns.Count - 1, Short)
-                xmlSettingsWriter.WriteElementString("playerNamesListColWidth" & theListLoop.ToString, CType(mainWindow.listViewPlayerNames.Columns(theListLoop).Width, String))
+            For theListLoop = 0 To mainWindow.listViewPlayerNames.Columns.Count - 1
+                xmlSettingsWriter.WriteElementString("playerNamesListColWidth" & theListLoop.ToString, mainWindow.listViewPlayerNames.Columns(theListLoop).Width.ToString)
             Next
 
             xmlSettingsWriter.WriteEndElement()
@@ -2345,13 +2326,10 @@ FindNoobRepeat:
             Dim theBansElement As String = ""
             Dim theBanOffset As Long = 0
             Dim theBanElementLoop As Long = 0
-            Dim theBanLoop As Integer = 0
             Dim theBanElementNumbered As Boolean
-            Dim theLoadBegin As Long
 
             'IF THERE ARE NO PLAIN BAN ENTRIES, THEN THE FILE USES NUMBERED BAN ENTRIES
             theBanElementNumbered = theBansStr.IndexOf("<rconnectBanEntry>") = -1
-            theLoadBegin = Now.Ticks
 
             Do
                 If theBanElementNumbered = True Then
@@ -2385,17 +2363,13 @@ FindNoobRepeat:
             Exit Sub
         End If
 
-        Dim theNewBan As CustomBan = Nothing
         Dim theMapPath As String = ""
         Dim theMapOffset As Long = 0
         Dim theMapElementLoop As Long = 0
-        Dim theBanLoop As Integer = 0
         Dim theMapElementNumbered As Boolean
-        Dim theLoadBegin As Long
 
         'IF THERE ARE NO PLAIN MAP ENTRIES, THEN THE FILE USES NUMBERED MAP ENTRIES
         theMapElementNumbered = theMapsStr.IndexOf("<MapPath>") = -1
-        theLoadBegin = Now.Ticks
 
         Do
             If theMapElementNumbered = True Then
@@ -2463,7 +2437,6 @@ FindNoobRepeat:
 
             Dim xmlBansWriter As System.Xml.XmlWriter
             Dim xmlSettings As System.Xml.XmlWriterSettings
-            Dim theBanLoop As Long
 
             'SAVE DATA TO XML
             Try
@@ -2479,12 +2452,10 @@ FindNoobRepeat:
                     xmlBansWriter.WriteStartElement("rconnectBans")
 
                     'WRITE OUT BANS
-                    theBanLoop = 0
                     For Each theBan As CustomBan In listBans.BanArrayList
                         xmlBansWriter.WriteStartElement("rconnectBanEntry")
                         theBan.writeBanToXML(xmlBansWriter)
                         xmlBansWriter.WriteEndElement()
-                        theBanLoop = theBanLoop + 1
                     Next
 
                     xmlBansWriter.WriteEndElement()
@@ -2773,9 +2744,9 @@ FindNoobRepeat:
     Public Shared Sub convertSpaceDelimStringToArrayList(ByRef theArrayList As ArrayList, ByVal theString As String)
         theArrayList.Clear()
         If theString.Length > 0 Then
-            Dim theSplitItems As Array = theString.Split(" ")
+            Dim theSplitItems As String() = theString.Split(" ")
             Dim theDelimLoop As Int16
-            For theDelimLoop = 0 To CType(theSplitItems.Length - 1, Short)
+            For theDelimLoop = 0 To theSplitItems.Length - 1
                 theArrayList.Add(theSplitItems(theDelimLoop))
             Next
         End If
@@ -2785,7 +2756,7 @@ FindNoobRepeat:
         If theArrayList.Count = 0 Then Return ""
 
         Dim theDelimLoop As Int16
-        For theDelimLoop = 0 To CType(theArrayList.Count - 1, Short)
+        For theDelimLoop = 0 To theArrayList.Count - 1
             theReturnString += theArrayList.Item(theDelimLoop)
             If theDelimLoop < (theArrayList.Count - 1) Then _
                 theReturnString &= " "
@@ -2797,8 +2768,8 @@ FindNoobRepeat:
     Public Shared Function getXMLElementValue(ByRef theXMLFile As String, ByVal elementName As String) As String
 
         Dim theXMLValue As String = ""
-        Dim lElementTagStart As Object
-        Dim lElementTagEnd As Object
+        Dim lElementTagStart As Integer
+        Dim lElementTagEnd As Integer
         lElementTagStart = theXMLFile.IndexOf("<" & elementName, 0, theXMLFile.Length, StringComparison.OrdinalIgnoreCase)
         If lElementTagStart < 0 Then Return theXMLValue
 
@@ -3200,7 +3171,7 @@ FindNoobRepeat:
 
         fileAvailable = False
 
-        Dim tempBuffer As Object = New Byte(32000) {}
+        Dim tempBuffer(32000) As Byte
         Dim theErrorStr As String
         Dim theDiskReadBytes As Integer
         Dim totalChatLogSize As Integer

@@ -166,7 +166,6 @@ Public Class ServerConnection
         'if a lot of users are lagging, then the server itself is lagged
         'which will affect all user pings
         Dim countLaggingUser As Int16 = 0
-        Dim theCount As Integer = 0
         ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds. The body runs once 5 seconds
         ' have passed since serverLagLastTime.
         If (Now.Ticks - serverLagLastTime) / TimeSpan.TicksPerSecond >= 5 Then
