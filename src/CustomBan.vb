@@ -493,8 +493,7 @@ Public Class CustomBan
                 If tmpString.IndexOf("RCONNECT:OK ") = 0 Then
                     Dim tmpnewID As String = tmpString.Substring(12) 'RCONNECT:OK
                     If tmpnewID <> "" Then _UID = tmpnewID
-                    Dim tmpinfo As String = "PERMABAN ADDED TO SERVER: '" & _Title & "' ID# " & _UID.ToString
-                    updateConnectionStatusLog(tmpinfo)
+                    updateConnectionStatusLog("PERMABAN ADDED TO SERVER: '" & _Title & "' ID# " & _UID.ToString)
                 Else
                     Return ("Error: " & tmpString)
                 End If
@@ -506,8 +505,7 @@ Public Class CustomBan
                 If tmpString <> "RCONNECT:OK" Then
                     Return ("Error: " & tmpString)
                 Else
-                    Dim tmpinfo As String = "PERMABAN EDITED ON SERVER: '" & _Title & "' ID# " & _UID.ToString
-                    updateConnectionStatusLog(tmpinfo)
+                    updateConnectionStatusLog("PERMABAN EDITED ON SERVER: '" & _Title & "' ID# " & _UID.ToString)
                 End If
             End If
         Else
