@@ -98,7 +98,7 @@ Public Class banWindow
             theCustomBan.Time = 0
         Else
             ' Temp ban
-            theCustomBan.Time = Now.Ticks + (theTimeInput * 60 * 10000000.0)
+            theCustomBan.Time = Now.Ticks + (theTimeInput * 60 * TimeSpan.TicksPerSecond)
         End If
 
         ' Save it!

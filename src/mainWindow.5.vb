@@ -8,9 +8,7 @@ Partial Public Class mainWindow
     Public Shared BanListLastRefreshed As Long = 0
 
     Private Sub mainWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The version literal 4.104D also appears in the startup log entry and the tray tooltip;
-        ' all three must be changed together.
-        Me.Text = "MPRconnect " & (4.104D).ToString & " [Disconnected]"
+        Me.Text = "MPRconnect " & rconnectVersion.ToString & " [Disconnected]"
 
         loadSettingsFromXML()
         loadAdminsFromXML()
@@ -35,7 +33,7 @@ Partial Public Class mainWindow
             startDiskConnectionLog()
         End If
 
-        updateConnectionStatusLog("Rconnect " & 4.104D & " started")
+        updateConnectionStatusLog("Rconnect " & rconnectVersion & " started")
 
         Dim t6 As Object = New Thread(AddressOf serverMonitorThread)
         t6.Start()
@@ -88,7 +86,7 @@ Partial Public Class mainWindow
                 ' 200,000,000 elapsed ticks is 20 s. The wait ends when the connection drops, when
                 ' no listener threads remain, or after 20 s, whichever comes first. It blocks the
                 ' UI thread throughout.
-                Do While (isConnected = True And activeRconnectListenerThreads > 0) And ((Now.Ticks - StartTickTime) / 10000000) < 20
+                Do While (isConnected = True And activeRconnectListenerThreads > 0) And ((Now.Ticks - StartTickTime) / TimeSpan.TicksPerSecond) < 20
                     Thread.Sleep(1)
                 Loop
 
@@ -351,7 +349,7 @@ Partial Public Class mainWindow
         isSystemTrayIconEnabled = Not isSystemTrayIconEnabled
 
         If isSystemTrayIconEnabled = True Then
-            notifyIconRconnect.Text = "Rconnect " & 4.104D
+            notifyIconRconnect.Text = "Rconnect " & rconnectVersion
             notifyIconRconnect.Icon = Me.Icon
             notifyIconRconnect.Visible = True
         Else

@@ -177,7 +177,7 @@ Partial Public Class mainWindow
         If Not Me.labelAutomaticBanDownloadLastUpdate.Text = "" Then Me.labelAutomaticBanDownloadLastUpdate.Text &= ", "
         ' The interval is in minutes and a tick is 100 ns, so minutes * 60 * 10,000,000 gives
         ' ticks; 30 minutes adds 18,000,000,000 ticks.
-        Me.labelAutomaticBanDownloadLastUpdate.Text &= "Next download: " & (New DateTime(AutomaticBanDownloadLastUpdate + System.Convert.ToInt64(AutomaticBanDownloadInterval) * 60 * 10000000)).ToLocalTime
+        Me.labelAutomaticBanDownloadLastUpdate.Text &= "Next download: " & (New DateTime(AutomaticBanDownloadLastUpdate + System.Convert.ToInt64(AutomaticBanDownloadInterval) * 60 * TimeSpan.TicksPerSecond)).ToLocalTime
 
     End Sub
 #End Region
@@ -377,7 +377,7 @@ Partial Public Class mainWindow
         End If
 
         ' Decimal.ToString uses the current culture, so the separator may be a comma.
-        Dim versionString As String = (4.104D).ToString
+        Dim versionString As String = rconnectVersion.ToString
 
         Me.Text = "MPRconnect " & versionString & " " & formTitle
 
@@ -472,7 +472,7 @@ Partial Public Class mainWindow
 
         Dim iconText As String
 
-        iconText = "Rconnect " & (4.104D).ToString
+        iconText = "Rconnect " & rconnectVersion.ToString
 
         If ServerConnection.isConnected Then
 
