@@ -37,10 +37,10 @@ Partial Class AdminWindow
         Me.checkBoxIsKickPriv = New System.Windows.Forms.CheckBox
         Me.labelProfileIDs = New System.Windows.Forms.Label
         Me.textBoxAdminProfileIDs = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.labelAdminIP = New System.Windows.Forms.Label
         Me.textBoxAdminIP = New System.Windows.Forms.TextBox
         Me.textBoxAdminDomain = New System.Windows.Forms.TextBox
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.labelAdminDomain = New System.Windows.Forms.Label
         Me.checkBoxIsPermaBanPriv = New System.Windows.Forms.CheckBox
         Me.groupBoxAdminPrivs.SuspendLayout()
         Me.SuspendLayout()
@@ -195,15 +195,15 @@ Partial Class AdminWindow
         Me.textBoxAdminProfileIDs.Size = New System.Drawing.Size(392, 20)
         Me.textBoxAdminProfileIDs.TabIndex = 7
         '
-        'Label1
+        'labelAdminIP
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(11, 61)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(60, 13)
-        Me.Label1.TabIndex = 1
-        Me.Label1.Text = "IP address:"
+        Me.labelAdminIP.AutoSize = True
+        Me.labelAdminIP.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.labelAdminIP.Location = New System.Drawing.Point(11, 61)
+        Me.labelAdminIP.Name = "labelAdminIP"
+        Me.labelAdminIP.Size = New System.Drawing.Size(60, 13)
+        Me.labelAdminIP.TabIndex = 1
+        Me.labelAdminIP.Text = "IP address:"
         '
         'textBoxAdminIP
         '
@@ -221,15 +221,15 @@ Partial Class AdminWindow
         Me.textBoxAdminDomain.Size = New System.Drawing.Size(243, 20)
         Me.textBoxAdminDomain.TabIndex = 6
         '
-        'Label2
+        'labelAdminDomain
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(159, 61)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(46, 13)
-        Me.Label2.TabIndex = 1
-        Me.Label2.Text = "Domain:"
+        Me.labelAdminDomain.AutoSize = True
+        Me.labelAdminDomain.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.labelAdminDomain.Location = New System.Drawing.Point(159, 61)
+        Me.labelAdminDomain.Name = "labelAdminDomain"
+        Me.labelAdminDomain.Size = New System.Drawing.Size(46, 13)
+        Me.labelAdminDomain.TabIndex = 1
+        Me.labelAdminDomain.Text = "Domain:"
         '
         'checkBoxIsPermaBanPriv
         '
@@ -249,9 +249,9 @@ Partial Class AdminWindow
         Me.ClientSize = New System.Drawing.Size(417, 257)
         Me.Controls.Add(Me.groupBoxAdminPrivs)
         Me.Controls.Add(Me.checkBoxAdminEnabled)
-        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.labelAdminDomain)
         Me.Controls.Add(Me.buttonAdminCancel)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.labelAdminIP)
         Me.Controls.Add(Me.labelProfileIDs)
         Me.Controls.Add(Me.buttonAdminSave)
         Me.Controls.Add(Me.textBoxAdminDomain)
@@ -287,8 +287,8 @@ Partial Class AdminWindow
     Friend WithEvents labelProfileIDs As System.Windows.Forms.Label
     Friend WithEvents textBoxAdminProfileIDs As System.Windows.Forms.TextBox
     Friend WithEvents checkBoxIsMapsPriv As System.Windows.Forms.CheckBox
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents labelAdminDomain As System.Windows.Forms.Label
+    Friend WithEvents labelAdminIP As System.Windows.Forms.Label
     Friend WithEvents textBoxAdminDomain As System.Windows.Forms.TextBox
     Friend WithEvents textBoxAdminIP As System.Windows.Forms.TextBox
     Friend WithEvents checkBoxIsPermaBanPriv As System.Windows.Forms.CheckBox

@@ -554,9 +554,9 @@ Partial Public Class mainWindow
         '
         'tabPageAbout
         '
-        Me.tabPageAbout.Controls.Add(Me.Label3)
-        Me.tabPageAbout.Controls.Add(Me.Button2)
-        Me.tabPageAbout.Controls.Add(Me.Label1)
+        Me.tabPageAbout.Controls.Add(Me.labelUpdatedBy)
+        Me.tabPageAbout.Controls.Add(Me.buttonVisitForums)
+        Me.tabPageAbout.Controls.Add(Me.labelCreatedBy)
         Me.tabPageAbout.Controls.Add(Me.labelRconnectAbout)
         Me.tabPageAbout.Controls.Add(Me.buttonVisitDalvivik)
         Me.tabPageAbout.Controls.Add(Me.buttonVisitCryMod)
@@ -567,33 +567,33 @@ Partial Public Class mainWindow
         Me.tabPageAbout.Text = "About"
         Me.tabPageAbout.UseVisualStyleBackColor = True
         '
-        'Label3
+        'labelUpdatedBy
         '
-        Me.Label3.AutoSize = True
-        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label3.Location = New System.Drawing.Point(9, 39)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(507, 31)
-        Me.Label3.TabIndex = 5
-        Me.Label3.Text = "now being updated by Jordan Fielder"
+        Me.labelUpdatedBy.AutoSize = True
+        Me.labelUpdatedBy.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.labelUpdatedBy.Location = New System.Drawing.Point(9, 39)
+        Me.labelUpdatedBy.Name = "labelUpdatedBy"
+        Me.labelUpdatedBy.Size = New System.Drawing.Size(507, 31)
+        Me.labelUpdatedBy.TabIndex = 5
+        Me.labelUpdatedBy.Text = "now being updated by Jordan Fielder"
         '
-        'Button2
+        'buttonVisitForums
         '
-        Me.Button2.Location = New System.Drawing.Point(15, 216)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(171, 23)
-        Me.Button2.TabIndex = 4
-        Me.Button2.Text = "Visit: MPCrysis Server Forums"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.buttonVisitForums.Location = New System.Drawing.Point(15, 216)
+        Me.buttonVisitForums.Name = "buttonVisitForums"
+        Me.buttonVisitForums.Size = New System.Drawing.Size(171, 23)
+        Me.buttonVisitForums.TabIndex = 4
+        Me.buttonVisitForums.Text = "Visit: MPCrysis Server Forums"
+        Me.buttonVisitForums.UseVisualStyleBackColor = True
         '
-        'Label1
+        'labelCreatedBy
         '
-        Me.Label1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.Location = New System.Drawing.Point(12, 79)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(343, 56)
-        Me.Label1.TabIndex = 3
-        Me.Label1.Text = "Rconnect was created by Kestrelbyte and was released as Open Source software in ver" & _
+        Me.labelCreatedBy.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.labelCreatedBy.Location = New System.Drawing.Point(12, 79)
+        Me.labelCreatedBy.Name = "labelCreatedBy"
+        Me.labelCreatedBy.Size = New System.Drawing.Size(343, 56)
+        Me.labelCreatedBy.TabIndex = 3
+        Me.labelCreatedBy.Text = "Rconnect was created by Kestrelbyte and was released as Open Source software in ver" & _
             "sion 4.007. This new version got some improvements made by Jordan Fielder."
         '
         'labelRconnectAbout
@@ -697,7 +697,7 @@ Partial Public Class mainWindow
         Me.groupBoxGeneralSettings.PerformLayout()
         Me.tabPageUsers.ResumeLayout(False)
         Me.tabPageUsers.PerformLayout()
-        Me.ContextMenuStrip1.ResumeLayout(False)
+        Me.contextMenuStripUsers.ResumeLayout(False)
         Me.tabPageBans.ResumeLayout(False)
         Me.tabPageBans.PerformLayout()
         Me.TabControlBans.ResumeLayout(False)

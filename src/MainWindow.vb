@@ -564,7 +564,7 @@ Partial Public Class mainWindow
         '
         'tabPageUsers
         '
-        Me.tabPageUsers.Controls.Add(Me.Button1)
+        Me.tabPageUsers.Controls.Add(Me.buttonPenaltyBox)
         Me.tabPageUsers.Controls.Add(Me.buttonCustomUserButton)
         Me.tabPageUsers.Controls.Add(Me.ComboBoxCustomUser)
         Me.tabPageUsers.Controls.Add(Me.TextBoxCustomUser)
@@ -582,14 +582,14 @@ Partial Public Class mainWindow
         Me.tabPageUsers.Text = "Users"
         Me.tabPageUsers.UseVisualStyleBackColor = True
         '
-        'Button1
+        'buttonPenaltyBox
         '
-        Me.Button1.Location = New System.Drawing.Point(224, 279)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 10
-        Me.Button1.Text = "Penalty Box"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.buttonPenaltyBox.Location = New System.Drawing.Point(224, 279)
+        Me.buttonPenaltyBox.Name = "buttonPenaltyBox"
+        Me.buttonPenaltyBox.Size = New System.Drawing.Size(75, 23)
+        Me.buttonPenaltyBox.TabIndex = 10
+        Me.buttonPenaltyBox.Text = "Penalty Box"
+        Me.buttonPenaltyBox.UseVisualStyleBackColor = True
         '
         'buttonCustomUserButton
         '
@@ -675,7 +675,7 @@ Partial Public Class mainWindow
         '
         Me.listViewUsers.AllowColumnReorder = True
         Me.listViewUsers.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colheaderUsersUserName, Me.colheaderUsersID, Me.colheaderUsersAddress, Me.colheaderUsersDomain, Me.colheaderUsersPing, Me.colheaderUsersState, Me.colheaderUsersProfile, Me.colheaderUsersConnectTime, Me.colheaderUsersIsAdmin})
-        Me.listViewUsers.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.listViewUsers.ContextMenuStrip = Me.contextMenuStripUsers
         Me.listViewUsers.FullRowSelect = True
         Me.listViewUsers.GridLines = True
         Me.listViewUsers.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
@@ -731,11 +731,11 @@ Partial Public Class mainWindow
         Me.colheaderUsersIsAdmin.Text = "Type"
         Me.colheaderUsersIsAdmin.Width = 40
         '
-        'ContextMenuStrip1
+        'contextMenuStripUsers
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KickToolStripMenuItem, Me.BanToolStripMenuItem, Me.PermaBanToolStripMenuItem, Me.ToolStripMenuItem1, Me.PenaltyBoxToolStripMenuItem, Me.ToolStripMenuItem2, Me.AwardPPCPToolStripMenuItem})
-        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
-        Me.ContextMenuStrip1.Size = New System.Drawing.Size(146, 126)
+        Me.contextMenuStripUsers.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KickToolStripMenuItem, Me.BanToolStripMenuItem, Me.PermaBanToolStripMenuItem, Me.toolStripSeparatorAfterBans, Me.PenaltyBoxToolStripMenuItem, Me.toolStripSeparatorAfterPenaltyBox, Me.AwardPPCPToolStripMenuItem})
+        Me.contextMenuStripUsers.Name = "contextMenuStripUsers"
+        Me.contextMenuStripUsers.Size = New System.Drawing.Size(146, 126)
         '
         'KickToolStripMenuItem
         '
@@ -755,10 +755,10 @@ Partial Public Class mainWindow
         Me.PermaBanToolStripMenuItem.Size = New System.Drawing.Size(145, 22)
         Me.PermaBanToolStripMenuItem.Text = "Perma-Ban"
         '
-        'ToolStripMenuItem1
+        'toolStripSeparatorAfterBans
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(142, 6)
+        Me.toolStripSeparatorAfterBans.Name = "toolStripSeparatorAfterBans"
+        Me.toolStripSeparatorAfterBans.Size = New System.Drawing.Size(142, 6)
         '
         'PenaltyBoxToolStripMenuItem
         '
@@ -766,10 +766,10 @@ Partial Public Class mainWindow
         Me.PenaltyBoxToolStripMenuItem.Size = New System.Drawing.Size(145, 22)
         Me.PenaltyBoxToolStripMenuItem.Text = "Penalty Box"
         '
-        'ToolStripMenuItem2
+        'toolStripSeparatorAfterPenaltyBox
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(142, 6)
+        Me.toolStripSeparatorAfterPenaltyBox.Name = "toolStripSeparatorAfterPenaltyBox"
+        Me.toolStripSeparatorAfterPenaltyBox.Size = New System.Drawing.Size(142, 6)
         '
         'AwardPPCPToolStripMenuItem
         '

@@ -34,7 +34,7 @@ Partial Class banWindow
         Me.buttonSave = New System.Windows.Forms.Button
         Me.buttonCancel = New System.Windows.Forms.Button
         Me.checkBoxBanActive = New System.Windows.Forms.CheckBox
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.labelBanTime = New System.Windows.Forms.Label
         Me.textBoxBanProfileID = New System.Windows.Forms.TextBox
         Me.buttonIPOnlyBan = New System.Windows.Forms.Button
         Me.buttonDomainOnlyBan = New System.Windows.Forms.Button
@@ -151,14 +151,14 @@ Partial Class banWindow
         Me.checkBoxBanActive.Text = "Active"
         Me.checkBoxBanActive.UseVisualStyleBackColor = True
         '
-        'Label1
+        'labelBanTime
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(378, 94)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(132, 13)
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Time (mins, 0=Permanent):"
+        Me.labelBanTime.AutoSize = True
+        Me.labelBanTime.Location = New System.Drawing.Point(378, 94)
+        Me.labelBanTime.Name = "labelBanTime"
+        Me.labelBanTime.Size = New System.Drawing.Size(132, 13)
+        Me.labelBanTime.TabIndex = 0
+        Me.labelBanTime.Text = "Time (mins, 0=Permanent):"
         '
         'textBoxBanProfileID
         '
@@ -288,7 +288,7 @@ Partial Class banWindow
         Me.Controls.Add(Me.textBoxBanIP)
         Me.Controls.Add(Me.textBoxBanTitle)
         Me.Controls.Add(Me.labelDomain)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.labelBanTime)
         Me.Controls.Add(Me.labelProfileID)
         Me.Controls.Add(Me.labelLastModBy)
         Me.Controls.Add(Me.labelUsername)
@@ -312,7 +312,7 @@ Partial Class banWindow
     Friend WithEvents labelProfileID As System.Windows.Forms.Label
     Friend WithEvents buttonSave As System.Windows.Forms.Button
     Friend WithEvents buttonCancel As System.Windows.Forms.Button
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents labelBanTime As System.Windows.Forms.Label
     Public WithEvents textBoxBanTitle As System.Windows.Forms.TextBox
     Public WithEvents textBoxBanIP As System.Windows.Forms.TextBox
     Public WithEvents textBoxBanDomain As System.Windows.Forms.TextBox

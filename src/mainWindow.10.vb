@@ -210,7 +210,7 @@ Partial Public Class mainWindow
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub buttonPenaltyBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonPenaltyBox.Click
         If listViewUsers.SelectedItems.Count <= 0 Or listViewUsers.Items.Count <= 0 Then Exit Sub
 
         Dim theText
@@ -251,11 +251,11 @@ Partial Public Class mainWindow
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub buttonVisitForums_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonVisitForums.Click
         System.Diagnostics.Process.Start("http://www.community.example")
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub buttonRestartRound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonRestartRound.Click
         Dim result As MsgBoxResult = MsgBox("Are you sure you want to restart the current round?", MsgBoxStyle.OkCancel, "MPRconnect - Restart Round?")
         ' Anything other than OK leaves the round running.
         If result = MsgBoxResult.Cancel Then Exit Sub
@@ -266,10 +266,10 @@ Partial Public Class mainWindow
         updateConnectionStatusLog("ROUND RESTARTED")
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' The time limit is sent exactly as typed in TextBox1.
-        sendCommandToQueue("g_timelimit " & TextBox1.Text)
-        updateConnectionStatusLog("NEW TIME LIMIT CONFIGURED: " & TextBox1.Text)
+    Private Sub buttonChangeTimeLimit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonChangeTimeLimit.Click
+        ' The time limit is sent exactly as typed in textBoxTimeLimit.
+        sendCommandToQueue("g_timelimit " & textBoxTimeLimit.Text)
+        updateConnectionStatusLog("NEW TIME LIMIT CONFIGURED: " & textBoxTimeLimit.Text)
     End Sub
 
     Private Sub KickToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KickToolStripMenuItem.Click

@@ -429,10 +429,10 @@ Partial Class mainWindow
         '
         'groupBoxServerStatusMap
         '
-        Me.groupBoxServerStatusMap.Controls.Add(Me.Button4)
-        Me.groupBoxServerStatusMap.Controls.Add(Me.Button3)
-        Me.groupBoxServerStatusMap.Controls.Add(Me.TextBox1)
-        Me.groupBoxServerStatusMap.Controls.Add(Me.Label2)
+        Me.groupBoxServerStatusMap.Controls.Add(Me.buttonRestartRound)
+        Me.groupBoxServerStatusMap.Controls.Add(Me.buttonChangeTimeLimit)
+        Me.groupBoxServerStatusMap.Controls.Add(Me.textBoxTimeLimit)
+        Me.groupBoxServerStatusMap.Controls.Add(Me.labelTimeLimit)
         Me.groupBoxServerStatusMap.Controls.Add(Me.buttonQueueMap)
         Me.groupBoxServerStatusMap.Controls.Add(Me.comboBoxServerGameMode)
         Me.groupBoxServerStatusMap.Controls.Add(Me.buttonLoadMap)
@@ -447,47 +447,47 @@ Partial Class mainWindow
         Me.groupBoxServerStatusMap.TabStop = False
         Me.groupBoxServerStatusMap.Text = "Current Map:"
         '
-        'Button4
+        'buttonRestartRound
         '
-        Me.Button4.Enabled = False
-        Me.Button4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button4.Location = New System.Drawing.Point(510, 46)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(75, 23)
-        Me.Button4.TabIndex = 8
-        Me.Button4.Text = "Restart"
-        Me.Button4.UseVisualStyleBackColor = True
+        Me.buttonRestartRound.Enabled = False
+        Me.buttonRestartRound.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.buttonRestartRound.Location = New System.Drawing.Point(510, 46)
+        Me.buttonRestartRound.Name = "buttonRestartRound"
+        Me.buttonRestartRound.Size = New System.Drawing.Size(75, 23)
+        Me.buttonRestartRound.TabIndex = 8
+        Me.buttonRestartRound.Text = "Restart"
+        Me.buttonRestartRound.UseVisualStyleBackColor = True
         '
-        'Button3
+        'buttonChangeTimeLimit
         '
-        Me.Button3.Enabled = False
-        Me.Button3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button3.Location = New System.Drawing.Point(425, 46)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(75, 23)
-        Me.Button3.TabIndex = 7
-        Me.Button3.Text = "Change"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.buttonChangeTimeLimit.Enabled = False
+        Me.buttonChangeTimeLimit.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.buttonChangeTimeLimit.Location = New System.Drawing.Point(425, 46)
+        Me.buttonChangeTimeLimit.Name = "buttonChangeTimeLimit"
+        Me.buttonChangeTimeLimit.Size = New System.Drawing.Size(75, 23)
+        Me.buttonChangeTimeLimit.TabIndex = 7
+        Me.buttonChangeTimeLimit.Text = "Change"
+        Me.buttonChangeTimeLimit.UseVisualStyleBackColor = True
         '
-        'TextBox1
+        'textBoxTimeLimit
         '
-        Me.TextBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox1.Location = New System.Drawing.Point(333, 48)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(86, 20)
-        Me.TextBox1.TabIndex = 6
-        Me.TextBox1.Text = "60"
-        Me.TextBox1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.textBoxTimeLimit.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.textBoxTimeLimit.Location = New System.Drawing.Point(333, 48)
+        Me.textBoxTimeLimit.Name = "textBoxTimeLimit"
+        Me.textBoxTimeLimit.Size = New System.Drawing.Size(86, 20)
+        Me.textBoxTimeLimit.TabIndex = 6
+        Me.textBoxTimeLimit.Text = "60"
+        Me.textBoxTimeLimit.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'Label2
+        'labelTimeLimit
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(242, 51)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(85, 13)
-        Me.Label2.TabIndex = 5
-        Me.Label2.Text = "Time Limit (min.):"
+        Me.labelTimeLimit.AutoSize = True
+        Me.labelTimeLimit.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.labelTimeLimit.Location = New System.Drawing.Point(242, 51)
+        Me.labelTimeLimit.Name = "labelTimeLimit"
+        Me.labelTimeLimit.Size = New System.Drawing.Size(85, 13)
+        Me.labelTimeLimit.TabIndex = 5
+        Me.labelTimeLimit.Text = "Time Limit (min.):"
         '
         'buttonQueueMap
         '

@@ -193,7 +193,7 @@ Partial Public Class mainWindow
         TextBoxCustomUser.Top += ySize
         TextBoxCustomUser.Width += xSize
 
-        Button1.Top += ySize
+        buttonPenaltyBox.Top += ySize
 
         'Resize the connection log tab control
         textBoxConnectionLog.Width += xSize

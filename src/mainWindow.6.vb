@@ -390,7 +390,7 @@ Partial Public Class mainWindow
             If buttonPermaBan.Enabled = False Then buttonPermaBan.Enabled = True
             If buttonPunkbusterBan.Enabled = False Then buttonPunkbusterBan.Enabled = True
             If buttonCustomUserButton.Enabled = False Then buttonCustomUserButton.Enabled = True
-            If Button1.Enabled = False Then Button1.Enabled = True
+            If buttonPenaltyBox.Enabled = False Then buttonPenaltyBox.Enabled = True
 
         Else
             If buttonUserKick.Enabled = True Then buttonUserKick.Enabled = False
@@ -400,7 +400,7 @@ Partial Public Class mainWindow
             If buttonPermaBan.Enabled = True Then buttonPermaBan.Enabled = False
             If buttonPunkbusterBan.Enabled = True Then buttonPunkbusterBan.Enabled = False
             If buttonCustomUserButton.Enabled = True Then buttonCustomUserButton.Enabled = False
-            If Button1.Enabled = True Then Button1.Enabled = False
+            If buttonPenaltyBox.Enabled = True Then buttonPenaltyBox.Enabled = False
         End If
 
     End Sub

@@ -239,18 +239,18 @@ Partial Public Class mainWindow
         If isConnected Then
             ' This runs on every timer tick, so Enabled is written only when it differs from the
             ' connection state.
-            If Not Me.Button3.Enabled Then
-                Me.Button3.Enabled = True
+            If Not Me.buttonChangeTimeLimit.Enabled Then
+                Me.buttonChangeTimeLimit.Enabled = True
             End If
-            If Not Me.Button4.Enabled Then
-                Me.Button4.Enabled = True
+            If Not Me.buttonRestartRound.Enabled Then
+                Me.buttonRestartRound.Enabled = True
             End If
         Else
-            If Me.Button3.Enabled Then
-                Me.Button3.Enabled = False
+            If Me.buttonChangeTimeLimit.Enabled Then
+                Me.buttonChangeTimeLimit.Enabled = False
             End If
-            If Me.Button4.Enabled Then
-                Me.Button4.Enabled = False
+            If Me.buttonRestartRound.Enabled Then
+                Me.buttonRestartRound.Enabled = False
             End If
         End If
     End Sub

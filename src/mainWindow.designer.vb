@@ -295,20 +295,20 @@ Partial Class mainWindow
     Friend WithEvents TextBoxConfigEditor As System.Windows.Forms.TextBox
     Friend WithEvents LabelBanCount As System.Windows.Forms.Label
     Friend WithEvents buttonWebServerSaveSettings As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Button4 As System.Windows.Forms.Button
-    Friend WithEvents Button3 As System.Windows.Forms.Button
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents buttonPenaltyBox As System.Windows.Forms.Button
+    Friend WithEvents buttonVisitForums As System.Windows.Forms.Button
+    Friend WithEvents labelCreatedBy As System.Windows.Forms.Label
+    Friend WithEvents labelTimeLimit As System.Windows.Forms.Label
+    Friend WithEvents textBoxTimeLimit As System.Windows.Forms.TextBox
+    Friend WithEvents buttonRestartRound As System.Windows.Forms.Button
+    Friend WithEvents buttonChangeTimeLimit As System.Windows.Forms.Button
+    Friend WithEvents contextMenuStripUsers As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents KickToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PermaBanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents toolStripSeparatorAfterBans As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PenaltyBoxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents toolStripSeparatorAfterPenaltyBox As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents AwardPPCPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents labelUpdatedBy As System.Windows.Forms.Label
 End Class
