@@ -213,7 +213,7 @@ Partial Public Class mainWindow
     Private Sub buttonPenaltyBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonPenaltyBox.Click
         If listViewUsers.SelectedItems.Count <= 0 Or listViewUsers.Items.Count <= 0 Then Exit Sub
 
-        Dim theText
+        Dim theText As String
         buttonUserBan.Enabled = False
 
         'Get the players name
@@ -312,7 +312,7 @@ Partial Public Class mainWindow
     Private Sub BanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BanToolStripMenuItem.Click
         If listViewUsers.SelectedItems.Count <= 0 Or listViewUsers.Items.Count <= 0 Then Exit Sub
 
-        Dim theText
+        Dim theText As String
         buttonUserBan.Enabled = False
 
         'Get the players name
@@ -375,7 +375,7 @@ Partial Public Class mainWindow
     Private Sub PenaltyBoxToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PenaltyBoxToolStripMenuItem.Click
         If listViewUsers.SelectedItems.Count <= 0 Or listViewUsers.Items.Count <= 0 Then Exit Sub
 
-        Dim theText
+        Dim theText As String
         buttonUserBan.Enabled = False
 
         'Get the players name
@@ -409,7 +409,7 @@ Partial Public Class mainWindow
     Private Sub AwardPPCPToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AwardPPCPToolStripMenuItem.Click
         If listViewUsers.SelectedItems.Count <= 0 Or listViewUsers.Items.Count <= 0 Then Exit Sub
 
-        Dim theText
+        Dim theText As String
         buttonUserBan.Enabled = False
 
         'Get the players name

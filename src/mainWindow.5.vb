@@ -23,11 +23,11 @@ Partial Public Class mainWindow
 
         ' New threads are foreground by default, so these keep the process alive after the form
         ' closes until their loops end.
-        Dim t1 As Object = New Thread(AddressOf connectionLogThread)
-        t1.Start()
+        Dim theConnectionLogThread As New Thread(AddressOf connectionLogThread)
+        theConnectionLogThread.Start()
 
-        Dim t2 As Object = New Thread(AddressOf serverLogThread)
-        t2.Start()
+        Dim theServerLogThread As New Thread(AddressOf serverLogThread)
+        theServerLogThread.Start()
 
         If connectionLogSaveToDisk = True Then
             startDiskConnectionLog()
@@ -35,8 +35,8 @@ Partial Public Class mainWindow
 
         updateConnectionStatusLog("Rconnect " & rconnectVersion & " started")
 
-        Dim t6 As Object = New Thread(AddressOf serverMonitorThread)
-        t6.Start()
+        Dim theServerMonitorThread As New Thread(AddressOf serverMonitorThread)
+        theServerMonitorThread.Start()
 
         If isSystemTrayIconEnabled = True Then
             isSystemTrayIconEnabled = False 'Hack so the toggleSystemTrayIcon function doesnt invert the setting
@@ -80,7 +80,7 @@ Partial Public Class mainWindow
             If isAppClosing = True Then
                 doServerDisconnect()
 
-                Dim StartTickTime
+                Dim StartTickTime As Long
                 StartTickTime = Now.Ticks
                 ' Ticks are 100 ns, so dividing by 10,000,000 gives seconds; for example,
                 ' 200,000,000 elapsed ticks is 20 s. The wait ends when the connection drops, when

@@ -351,7 +351,7 @@ Partial Public Class mainWindow
                             listViewUsers.Items(userLoop).SubItems(3).Text = userDomain
                             ' The average ping is rounded with CInt, which rounds halves to even,
                             ' so 42.5 shows as 42 and 43.5 as 44.
-                            listViewUsers.Items(userLoop).SubItems(4).Text = anUser.CurrentPing.ToString + " (" + CStr(CInt(anUser.averagePing)) + ")"
+                            listViewUsers.Items(userLoop).SubItems(4).Text = anUser.CurrentPing.ToString + " (" + anUser.averagePing.ToString + ")"
                             listViewUsers.Items(userLoop).SubItems(5).Text = anUser.State.ToString
                             listViewUsers.Items(userLoop).SubItems(6).Text = anUser.ProfileID.ToString
                             listViewUsers.Items(userLoop).SubItems(7).Text = anUser.TimeSmart

@@ -126,7 +126,7 @@ Partial Public Class mainWindow
 
     Private Sub buttonChangeLockWindowPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonChangeLockWindowPassword.Click
         'Temp storage place for the lock window password
-        Dim TempPassword As Object
+        Dim TempPassword As String
 
         TempPassword = InputBox("Please enter a new window unlock password:", "Rconnect Master - New window unlock password")
         ' InputBox returns "" both on Cancel and on empty input, so an empty password can never be
@@ -303,7 +303,7 @@ Partial Public Class mainWindow
             ' guarantees there is at least one ", " to drop.
             banUserNameStr = banUserNameStr.Substring(0, banUserNameStr.Length - 2)
 
-            Dim theUserBanReason As Object
+            Dim theUserBanReason As String
             theUserBanReason = InputBox("Do you want to ban:" & vbCrLf & banUserNameStr & vbCrLf & vbCrLf & "Enter a ban reason, or leave blank to cancel", "Rconnect - Kick User")
             If theUserBanReason <> "" Then
 
@@ -329,7 +329,7 @@ Partial Public Class mainWindow
         Dim selectedUserListViewIndex As Int16
         Dim selectedUserSlotID As Int64
         Dim selectedUser As ConnectedUser
-        Dim newBanLogItem As Object
+        Dim newBanLogItem As CustomBan
         Dim foundBanWindow As banWindow
 
         'This is a HELL of a lot like the buttonUserBan code.
@@ -377,7 +377,7 @@ Partial Public Class mainWindow
 
             banUserNameStr = banUserNameStr.Substring(0, banUserNameStr.Length - 2)
 
-            Dim theUserBanReason As Object
+            Dim theUserBanReason As String
             theUserBanReason = InputBox("Do you want to Punkbuster ban:" & vbCrLf & banUserNameStr & vbCrLf & vbCrLf & "Enter a ban reason, or leave blank to cancel", "Rconnect - Punkbuster Ban user")
             If theUserBanReason <> "" Then
 
@@ -520,12 +520,12 @@ Partial Public Class mainWindow
 
     Private Sub buttonStartCrysisServerNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonStartCrysisServerNow.Click
         'Handle the case where users start many copies of the server, by asking them first...
-        Dim allCrysisServerProcesses As Object
+        Dim allCrysisServerProcesses As Process()
         ' The match is by process name without ".exe"; a server started under another executable
         ' name is not detected.
         allCrysisServerProcesses = System.Diagnostics.Process.GetProcessesByName("CrysisDedicatedServer")
         ' With no matching process the server starts without asking.
-        If allCrysisServerProcesses.length <> 0 Then
+        If allCrysisServerProcesses.Length <> 0 Then
             'Ask for confirmation...
             Dim confirmResult As Microsoft.VisualBasic.MsgBoxResult
             confirmResult = MsgBox("Crysis Server is present in the task list - are you sure you want to open another?", MsgBoxStyle.YesNo, "Rconnect - Start new server?")

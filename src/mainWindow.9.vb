@@ -38,7 +38,7 @@ Partial Public Class mainWindow
     End Sub
     Private Sub buttonAutoSayDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAutoSayDelete.Click
         If Me.listViewAutoSay.SelectedItems.Count > 0 And Me.listViewAutoSay.Items.Count > 0 Then
-            Dim aMsgBoxResult As Object = MsgBox("Delete this Auto-Say text?", MsgBoxStyle.OkCancel, "Rconnect: Delete Auto-Say text")
+            Dim aMsgBoxResult As MsgBoxResult = MsgBox("Delete this Auto-Say text?", MsgBoxStyle.OkCancel, "Rconnect: Delete Auto-Say text")
             ' Any result other than Cancel, which here means OK, goes ahead with the delete.
             If aMsgBoxResult <> MsgBoxResult.Cancel Then
                 ' Remove from the last selected item to the first. Each removal also drops the
@@ -51,9 +51,9 @@ Partial Public Class mainWindow
     End Sub
     Private Sub buttonAutoSayUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAutoSayUp.Click
         If Me.listViewAutoSay.SelectedItems.Count = 1 And Me.listViewAutoSay.Items.Count > 1 Then
-            Dim theSelectedIndex As Object = Me.listViewAutoSay.SelectedItems.Item(0).Index
+            Dim theSelectedIndex As Integer = Me.listViewAutoSay.SelectedItems.Item(0).Index
             If theSelectedIndex > 0 Then
-                Dim theText As Object = Me.listViewAutoSay.SelectedItems.Item(0).SubItems(0).Text
+                Dim theText As String = Me.listViewAutoSay.SelectedItems.Item(0).SubItems(0).Text
                 ' Inserting the copy above the selected item pushes the original down one place.
                 ' For example, selected index 3: the copy goes to 2 and the original moves to 4,
                 ' which is the index removed next.
@@ -65,9 +65,9 @@ Partial Public Class mainWindow
     End Sub
     Private Sub buttonAutoSayDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAutoSayDown.Click
         If Me.listViewAutoSay.SelectedItems.Count = 1 And Me.listViewAutoSay.Items.Count > 1 Then
-            Dim theSelectedIndex As Object = Me.listViewAutoSay.SelectedItems.Item(0).Index
+            Dim theSelectedIndex As Integer = Me.listViewAutoSay.SelectedItems.Item(0).Index
             If theSelectedIndex < Me.listViewAutoSay.Items.Count - 1 Then
-                Dim theText As Object = Me.listViewAutoSay.SelectedItems.Item(0).SubItems(0).Text
+                Dim theText As String = Me.listViewAutoSay.SelectedItems.Item(0).SubItems(0).Text
                 ' Insert the copy after the next item, then remove the original. For example,
                 ' selected index 3: the copy goes to 5, the original at 3 is removed, and the copy
                 ' ends up at 4.
@@ -134,8 +134,6 @@ Partial Public Class mainWindow
         If Me.listViewBans.SelectedItems.Count > 0 And Me.listViewBans.Items.Count > 0 Then
             Dim anErrorMsg As String = ""
             SyncLock lockBanList
-                Dim theIndex As Int32 = 0
-                Dim theTempBanCollection As New Collection
                 Dim thebanidinterface As CustomBan = Nothing
                 Dim aDel As Boolean = False
                 For i As Int32 = Me.listViewBans.SelectedItems.Count - 1 To 0 Step -1
@@ -268,7 +266,7 @@ Partial Public Class mainWindow
                 Exit Sub
             End If
             For Each theListItem As ListViewItem In Me.listViewAdmins.SelectedItems
-                Dim aSelectedAdmin As Object = theListItem.SubItems(0).Text.ToString()
+                Dim aSelectedAdmin As String = theListItem.SubItems(0).Text
                 If aSelectedAdmin <> "" Then
                     SyncLock lockAdminList
                         Dim anAdmin As Admin = listAdmins.GetAdminByUsername(aSelectedAdmin)
@@ -291,7 +289,7 @@ Partial Public Class mainWindow
             End If
             Dim managedAtLeastOne As Boolean = False
             For Each theListItem As ListViewItem In Me.listViewAdmins.SelectedItems
-                Dim aSelectedAdmin As Object = theListItem.SubItems(0).Text.ToString()
+                Dim aSelectedAdmin As String = theListItem.SubItems(0).Text
                 If aSelectedAdmin <> "" Then
                     SyncLock lockAdminList
                         Dim anAdmin As Admin = listAdmins.GetAdminByUsername(aSelectedAdmin)
@@ -433,7 +431,7 @@ Partial Public Class mainWindow
     End Sub
     Private Sub buttonPermaBanDailyUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonPermaBanDailyUser.Click
         If Me.listViewDailyUsers.SelectedItems.Count = 1 And Me.listViewDailyUsers.Items.Count > 0 Then
-            Dim theNewCustomBan As Object = New CustomBan
+            Dim theNewCustomBan As New CustomBan
             theNewCustomBan.UserName = Me.listViewDailyUsers.SelectedItems.Item(0).SubItems(0).Text
             theNewCustomBan.IP = Me.listViewDailyUsers.SelectedItems.Item(0).SubItems(1).Text
             theNewCustomBan.Domain = Me.listViewDailyUsers.SelectedItems.Item(0).SubItems(2).Text
