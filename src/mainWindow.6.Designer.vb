@@ -1,4 +1,0 @@
-Partial Class mainWindow
-    Inherits System.Windows.Forms.Form
-
-End Class
